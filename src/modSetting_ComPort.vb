@@ -167,7 +167,7 @@ Read_INI:
         End Try
     End Function
 
-    Public Function gf_ComPort_SetStatus(Index As Integer, ByVal Obj) As Boolean
+    Public Function gf_ComPort_SetStatus(Index As Integer, ByVal Obj As Object) As Boolean
         Try
             Dim ObjTextBox As TextBox = Obj
             If ComPort(Index).PortStatus Then
@@ -184,7 +184,7 @@ Read_INI:
         End Try
     End Function
 
-    Public Function gf_ComPort_SetAlive(Index As Integer, ByVal Obj) As Boolean
+    Public Function gf_ComPort_SetAlive(Index As Integer, ByVal Obj As Object) As Boolean
         If Index < 1 Then gf_ComPort_SetAlive = False : Exit Function
         Try
             Dim ObjPicBox As PictureBox = Obj
@@ -217,7 +217,7 @@ Read_INI:
         End Try
     End Function
 
-    Public Function gf_ComPort_SetLamp(Index As Integer, ByVal Obj) As Boolean
+    Public Function gf_ComPort_SetLamp(Index As Integer, ByVal Obj As Object) As Boolean
         Try
             Dim ObjPicBox As PictureBox = Obj
             If ComPort(Index).PortStatus Then
@@ -234,7 +234,7 @@ Read_INI:
         End Try
     End Function
 
-    Public Function gf_ComPort_SetButton(Index As Integer, ByVal Obj1, ByVal Obj2) As Boolean
+    Public Function gf_ComPort_SetButton(Index As Integer, ByVal Obj1 As Object, ByVal Obj2 As Object) As Boolean
         Try
             Dim ObjButton As Button = Obj1
             ' The first button is enabled only while the port is closed and the second only while

@@ -268,7 +268,7 @@ Module modSetting_Engine
             LinePath = LineFold & LineFile                                                                  'INI파일 전체경로
 
             'Step.02 번호판 인식속성 설정배열 설정
-            Dim Port As CCameraGrabFrame = CameraPort
+            Dim Port As clsCamera = CameraPort
 
             ' The write order here is the read order in gf_Engine_Load. Add, remove or move a
             ' value in both places, or the values after it load into the wrong settings.
@@ -353,7 +353,7 @@ Module modSetting_Engine
             File = Nothing
 
             'Step.02 번호판 인식속성 설정배열 설정
-            Dim Port As CCameraGrabFrame = CameraPort
+            Dim Port As clsCamera = CameraPort
 
             Index = -1
 
