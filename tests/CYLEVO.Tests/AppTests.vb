@@ -17,7 +17,10 @@ Public Class AppTests
     Public Sub MainWindowShowsTitleFromAssembly()
         USB_LOCK_Use = False
         Dim main As frmApp_Main = Global.CYLEVO.My.MyProject.Forms.frmApp_Main
-        RunClosingMessages(Sub() main.Show())
+        RunClosingMessages(Sub()
+                               main.Show()
+                               main.Activate()
+                           End Sub)
         Assert.That(WaitFor(Function() main.FormTimer IsNot Nothing), [Is].True)
         Assert.That(main.Text, [Is].EqualTo("차량번호인식 출입관리 Ver 1.0.0.0"))
     End Sub
