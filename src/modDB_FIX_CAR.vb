@@ -222,7 +222,7 @@ Module modDB_FIX_CAR
 
             If gf_Database_Reader(DBSQL1, DBRS1, DBCmd1) = False Then
 
-                DBRS1.Close()
+                DBRS1?.Close()
 
                 gf_Fix_Car_Find = False
                 Exit Function
