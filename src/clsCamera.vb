@@ -336,7 +336,7 @@ Public Class clsCamera
 
             grabCamera.Dispose()
 
-            grabThread.Abort()
+            grabThread?.Abort()
 
             gf_Log_Keep(SectionName, "카메라 " & lnCameraIndex & "번 끊기에 완료하였습니다.")
             Return True
@@ -768,10 +768,11 @@ Public Class clsCamera
     ''' <summary> 트리거 후 이미지 파일 화면 출력 </summary>
     Private Function OnCameraSave() As Boolean
         Try
-            ' The text box shows the current grabMode, then the mode falls back to "SAVE", so a
-            ' value set through Grab is reported for one saved frame only.
-            grabtxtBox.Text = grabMode
+            ' The mode falls back to "SAVE" before the text box shows it, so a value set through Grab
+            ' is reported for one saved frame only, and one set while the report is handled holds.
+            Dim lsMode As String = grabMode
             grabMode = "SAVE"
+            grabtxtBox.Text = lsMode
             Return True
         Catch ex As Exception
             gf_Log_Keep(SectionName, "카메라 " & lnCameraIndex & "번 촬영 저장중 오류가 발생하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
