@@ -44,7 +44,7 @@ Public Class frmSystem_Monthly
 
     End Sub
 
-    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.Closing
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '폼화면이 닫기로 사라질때
 
         Try
