@@ -18,7 +18,7 @@ Public Class frmApp_Exit
 
     End Sub
 
-    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.Closing
+    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 

@@ -15,7 +15,7 @@ Public Class frmApp_Lock
 
     End Sub
 
-    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.Closing
+    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
     Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.Activated

@@ -88,7 +88,7 @@ Public Class frmApp_Main
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.Closing
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             Call gf_Log_keep(SectionName, "============================================================================================")
             Call gf_Log_keep(SectionName, "시스템 닫기를 시도하였습니다.")

@@ -58,7 +58,7 @@ Public Class frmCamera_Gain
 
     End Sub
 
-    Private Sub Form_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.Closing
+    Private Sub Form_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 

@@ -151,7 +151,7 @@ Partial Public Class frmSystem_Settings
         End Try
     End Sub
 
-    Private Sub Form_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.Closing
+    Private Sub Form_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' The flag is cleared before the timers are disposed, so it resets even when a dispose
             ' fails.

@@ -410,9 +410,9 @@ Partial Public Class frmSystem_Settings
 #Region " 제어기 "
     Private Sub cmdLanOpen1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanOpen1.Click
         Try
-            ' The buttons are updated from the port state, and the result message comes from
-            ' gf_LanPort_Check, not from PortOpen.
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_0).PortOpen()
+            ' PortDirectOpen waits for the connection, so the buttons and the result message
+            ' (gf_LanPort_Check) show the real link state.
+            LanPort(XCons.enmSerialList_LanPort.TcpSvr_0).PortDirectOpen()
             gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_0, cmdLanOpen1, cmdLanClose1)
 
             If gf_LanPort_Check(XCons.enmSerialList_LanPort.TcpSvr_0) = True Then
@@ -457,7 +457,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdLanOpen2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanOpen2.Click
         Try
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_1).PortOpen()
+            LanPort(XCons.enmSerialList_LanPort.TcpSvr_1).PortDirectOpen()
             gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_1, cmdLanOpen2, cmdLanClose2)
 
             If gf_LanPort_Check(XCons.enmSerialList_LanPort.TcpSvr_1) = True Then

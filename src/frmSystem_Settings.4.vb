@@ -13,10 +13,10 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdIOBOpen_Click(sender As Object, e As EventArgs) Handles cmdIOBOpen.Click
         Try
-            ' COM and LAN are checked separately. If both checks pass, the board is reopened on
+            ' COM and LAN are checked separately. If both are configured, the board is reopened on
             ' both links and two result messages appear. An exception on the COM side skips the
             ' LAN side.
-            If gf_ComPort_Check(1) = True Then
+            If gf_ComPort_NullCheck(1) = True Then
                 ' Closing first makes Open work as a reconnect when the port is already open.
                 ComPort(1).PortClose()
                 Dim returnValue As Boolean
@@ -31,10 +31,10 @@ Partial Public Class frmSystem_Settings
                 End If
             End If
 
-            If gf_LanPort_Check(3) = True Then
+            If gf_LanPort_NullCheck(3) = True Then
                 LanPort(3).PortClose()
                 Dim returnValue As Boolean
-                returnValue = LanPort(3).PortOpen()
+                returnValue = LanPort(3).PortDirectOpen()
                 gf_LanPort_SetButton(3, cmdIOBOpen, cmdIOBClose)
                 If returnValue Then
                     MessageBox.Show("입출력 LAN포트 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
