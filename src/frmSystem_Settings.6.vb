@@ -33,7 +33,7 @@ Partial Public Class frmSystem_Settings
             '---------------------------------------------------------------------------------------------------------------------------'
             modSystem_Image.gsImageFold = cboImgFold.Text                                    '-- 이미지 저장 폴더
             modSystem_Log.gsLogFold = cboLogFold.Text                                        '-- 로그 저장 폴더
-            modSystem_App.gsAppPass = txtAppPass.Text                                        '-- 시스템 설정 변경 시 비밀번호
+            modSystem_App.gsAppPass = UCase(txtAppPass.Text)                                 '-- 시스템 설정 변경 시 비밀번호
             ' Every check-box flag in this method is stored as the string "1" or "0", not as a
             ' Boolean, so readers must compare against "1".
             modSetting_Database.gsDBUncar = IIf(chkUncar.Checked, "1", "0")

@@ -109,7 +109,7 @@ Partial Class frmSystem_Settings
         Me.cmdLogFold = New Button With {.Name = "cmdLogFold", .Location = New Point(292, 4), .Size = New Size(70, 24), .Text = "찾기"}
         Me.panLogFold = New Panel With {.Name = "panLogFold", .Location = New Point(8, 350), .Size = New Size(560, 32), .BackColor = Color.WhiteSmoke}
         Me.labAppPass = New Label With {.Name = "labAppPass", .Location = New Point(0, 0), .Size = New Size(120, 28), .Text = "관리 비밀번호", .TextAlign = ContentAlignment.MiddleLeft, .BackColor = Color.LightSteelBlue}
-        Me.txtAppPass = New TextBox With {.Name = "txtAppPass", .Location = New Point(126, 4), .Size = New Size(160, 22), .CharacterCasing = CharacterCasing.Upper}
+        Me.txtAppPass = New TextBox With {.Name = "txtAppPass", .Location = New Point(126, 4), .Size = New Size(160, 22)}
         Me.panAppPass = New Panel With {.Name = "panAppPass", .Location = New Point(8, 386), .Size = New Size(560, 32), .BackColor = Color.WhiteSmoke}
         Me.Panel1 = New Panel With {.Name = "Panel1", .Location = New Point(8, 422), .Size = New Size(560, 8)}
         Me.cmdDBOpen = New Button With {.Name = "cmdDBOpen", .Location = New Point(590, 8), .Size = New Size(120, 36), .Text = "DB 연결"}

@@ -57,6 +57,9 @@ Public Class SettingsTests
         If Main.cmdSettings.Visible Then Lock(Nothing)
         For Each f In IniFiles().Where(Function(x) Not IniKept.ContainsKey(x)) : File.Delete(f) : Next
         For Each kv In IniKept : File.WriteAllBytes(kv.Key, kv.Value) : Next
+        For Each p In Directory.GetFileSystemEntries(gsAppPath).Where(Function(x) Path.GetFileName(x) Like "[IL]*Set\*")
+            If Directory.Exists(p) Then Directory.Delete(p, True) Else File.Delete(p)
+        Next
         GlobalsBack.ForEach(Sub(a) a())
         RunClosingMessages(Sub() Main.Form_Reset())
     End Sub
@@ -114,7 +117,7 @@ Public Class SettingsTests
             ElseIf chk IsNot Nothing Then
                 chk.Checked = Not chk.Checked
             ElseIf rad IsNot Nothing Then
-                If c.Name = "radCameraGainMode2" Then rad.Checked = True Else Continue For
+                If c.Name = "radCameraGainMode3" Then rad.Checked = True Else Continue For
             ElseIf dtp IsNot Nothing Then
                 dtp.Value = Today.AddSeconds(3600 + 61 * (n + done.Count))
             Else
@@ -154,7 +157,7 @@ Public Class SettingsTests
         Next
         Assert.That({gsDBName, gsDBPass, gsAppPass, gsImageFold, gsGateName, gsGateTypeCode}, [Is].EqualTo({"cylevo_set", "setpass", "2580", "ImgSet\", "정문입구", gf_Str_StrToCode(entered("cboGateType"))}))
         Assert.That({LanPort(1).PortNo, LanPort(3).PortNo, ComPort(1).PortName, ComPort(2).BaudRate}, [Is].EqualTo({"5101", "5103", "COM9", "38400"}))
-        Assert.That({CameraPort.CameraCode, CameraPort.GainMode, CameraPort.GainRaw, gnPlateRange, grPlateArea.Right, gnPlateXRatio, gnLEDShowTime}, [Is].EqualTo({"SN-4711", 2, 400, 1, 630, 110.0F, 5}))
+        Assert.That({CameraPort.CameraCode, CameraPort.GainMode, CameraPort.GainRaw, gnPlateRange, grPlateArea.Right, gnPlateXRatio, gnLEDShowTime}, [Is].EqualTo({"SN-4711", 3, 400, 1, 630, 110.0F, 5}))
         ' The A lines (입구 안내) are saved from their own boxes, not from the N lines.
         Assert.That({gsLEDA1Str, gsLEDA4Str, gsLEDN1Str, gf_Str_StrToCode(gsLEDA2Rgb)}, [Is].EqualTo({"A1문구", "A4문구", "N1문구", "03"}))
     End Sub
@@ -187,6 +190,29 @@ Public Class SettingsTests
         Assert.That(Messages, Has.None.Contains("에러"))
         For Each kv In entered : Assert.That(Shown(Find(g, kv.Key)), [Is].EqualTo(kv.Value), kv.Key) : Next
         Assert.That({T_GAIN_LIST(7).GainRaw10, T_GAIN_LIST(7).ExposureTimeRaw3, T_GAIN_LIST(7).GainSTime2}, [Is].EqualTo({110, 2003, "02:01:00"}))
+    End Sub
+
+    <Test>
+    Public Sub HostAndIoBoardOpenWaitForTheConnection()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        For Each i In {1, 3}
+            LanPort(i).PortClose() : LanPort(i).PortIP = "127.0.0.1" : LanPort(i).PortNo = CStr(CType(l.LocalEndpoint, Net.IPEndPoint).Port)
+            gf_LanPort_Save(i)
+        Next
+        ComPort(1).PortName = "NONE" : gf_ComPort_Save(1) ' I/O board on LAN only
+        Dim f = OpenSettings()
+        Dim said As New List(Of String)
+        For Each t In {Tuple.Create(1, f.cmdLanOpen1), Tuple.Create(5, f.cmdIOBOpen)}
+            RunClosingMessages(Sub() f.tabMenu.SelectedIndex = t.Item1)
+            Messages.Clear()
+            RunClosingMessages(Sub() t.Item2.PerformClick())
+            said.AddRange(Messages)
+        Next
+        Dim up = {LanPort(1).PortStatus, LanPort(3).PortStatus, f.cmdLanOpen1.Enabled, f.cmdIOBOpen.Enabled}
+        l.Stop()
+        Assert.That(said, [Is].EqualTo({"OK정보", "OK정보"}))
+        Assert.That(up, [Is].EqualTo({True, True, False, False}))
     End Sub
 
     <Test>
