@@ -33,7 +33,7 @@ Partial Public Class frmSystem_Settings
             '---------------------------------------------------------------------------------------------------------------------------'
             modSystem_Image.gsImageFold = cboImgFold.Text                                    '-- 이미지 저장 폴더
             modSystem_Log.gsLogFold = cboLogFold.Text                                        '-- 로그 저장 폴더
-            modSystem_App.gsAppPass = txtAppPass.Text                                        '-- 시스템 설정 변경 시 비밀번호
+            modSystem_App.gsAppPass = UCase(txtAppPass.Text)                                 '-- 시스템 설정 변경 시 비밀번호
             ' Every check-box flag in this method is stored as the string "1" or "0", not as a
             ' Boolean, so readers must compare against "1".
             modSetting_Database.gsDBUncar = IIf(chkUncar.Checked, "1", "0")
@@ -200,14 +200,14 @@ Partial Public Class frmSystem_Settings
             modSetting_Display.gsLEDS2Rgb = cboLEDS2Rgb.Text                                        '-- 전광판 표출문자 SET
             modSetting_Display.gsLEDS3Rgb = cboLEDS3Rgb.Text                                        '-- 전광판 표출문자 SET
             modSetting_Display.gsLEDS4Rgb = cboLEDS4Rgb.Text                                        '-- 전광판 표출문자 SET            
-            modSetting_Display.gsLEDA1Str = cboLEDN1Str.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA2Str = cboLEDN2Str.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA3Str = cboLEDN3Str.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA4Str = cboLEDN4Str.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA1Rgb = cboLEDN1Rgb.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA2Rgb = cboLEDN2Rgb.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA3Rgb = cboLEDN3Rgb.Text                                        '-- 전광판 표출문자 SET
-            modSetting_Display.gsLEDA4Rgb = cboLEDN4Rgb.Text                                        '-- 전광판 표출문자 SET        
+            modSetting_Display.gsLEDA1Str = cboLEDA1Str.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA2Str = cboLEDA2Str.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA3Str = cboLEDA3Str.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA4Str = cboLEDA4Str.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA1Rgb = cboLEDA1Rgb.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA2Rgb = cboLEDA2Rgb.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA3Rgb = cboLEDA3Rgb.Text                                        '-- 전광판 표출문자 SET
+            modSetting_Display.gsLEDA4Rgb = cboLEDA4Rgb.Text                                        '-- 전광판 표출문자 SET        
             modSetting_Display.gsLEDR1Str = cboLEDR1Str.Text                                        '-- 전광판 표출문자 SET
             modSetting_Display.gsLEDR2Str = cboLEDR2Str.Text                                        '-- 전광판 표출문자 SET
             modSetting_Display.gsLEDR1Rgb = cboLEDR1Rgb.Text                                        '-- 전광판 표출문자 SET
