@@ -204,6 +204,10 @@ Public Class clsComPort
                 ' The handler is attached only after Open succeeds, so a failed open leaves no
                 ' handler behind.
                 AddHandler ComPort.DataReceived, AddressOf DataReceived
+                ' Mono never raises DataReceived, so there a thread polls the open port instead.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    Dim loPoll As New Threading.Thread(AddressOf PortPoll) : loPoll.IsBackground = True : loPoll.Start(ComPort)
+                End If
 
                 gf_Log_Keep(SectionName, "COM포트 " & lnPortIndex & "번 연결에 성공하였습니다.")
 
@@ -388,6 +392,18 @@ Public Class clsComPort
         Catch ex As Exception
             gf_Log_Keep(SectionName, "COM포트 " & lnPortIndex & "번 수신에 실패하였습니다.(원인: " & ex.Message & ")")
 
+        End Try
+    End Sub
+
+    '--------------------------------------------------
+    ' 문자 수신 확인 (Mono). 포트가 닫히면 끝난다.
+    '--------------------------------------------------
+    Private Sub PortPoll(ByVal aoPort As Object)
+        Try
+            While aoPort.IsOpen
+                If aoPort.BytesToRead > 0 Then DataReceived(aoPort, Nothing) Else Threading.Thread.Sleep(20)
+            End While
+        Catch ex As Exception
         End Try
     End Sub
 
