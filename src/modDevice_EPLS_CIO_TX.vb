@@ -286,7 +286,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_OutputTimer(Index As Integer, anCh1 As Integer, anCh2 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSCIO_TX_OutputTimer(3, anCh1, anCh2) Then
+            If gf_EPLSLIO_TX_OutputTimer(3, anCh1, anCh2) Then
                 gf_EPLSCIO_TX_OutputTimer = True
             Else
                 gf_EPLSCIO_TX_OutputTimer = False

@@ -65,10 +65,9 @@ Module modDevice_EPLS_LED_TX
 
     Public Function gf_EPLSLED_TX_PowerOn(ByVal Index As Integer) As Boolean
 
-        ' With no port the I/O controller handles the request; the result is False either way.
+        ' With no port the I/O controller handles the request and its result is returned.
         If ComPort(Index).PortName = "NONE" Then
-            Call gf_EPLSLIO_TX_LEDPowerOn(3)
-            Return False
+            Return gf_EPLSLIO_TX_LEDPowerOn(3)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -109,8 +108,7 @@ Module modDevice_EPLS_LED_TX
     Public Function gf_EPLSLED_TX_PowerOff(ByVal Index As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            Call gf_EPLSLIO_TX_LEDPowerOff(3)
-            Return False
+            Return gf_EPLSLIO_TX_LEDPowerOff(3)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -149,8 +147,7 @@ Module modDevice_EPLS_LED_TX
     Public Function gf_EPLSLED_TX_Setting(ByVal Index As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            Call gf_EPLSLIO_TX_LEDSettings(3)
-            Return False
+            Return gf_EPLSLIO_TX_LEDSettings(3)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -196,12 +193,10 @@ Module modDevice_EPLS_LED_TX
                                        ByVal asColor3 As String, ByVal asText3 As String, _
                                        ByVal asColor4 As String, ByVal asText4 As String) As Boolean
 
-        ' With no port configured the request goes to the I/O controller and False is returned
-        ' whatever that call does. A False result therefore doesn't by itself mean nothing was
-        ' shown.
+        ' With no port configured the request goes to the I/O controller and its result is
+        ' returned.
         If ComPort(Index).PortName = "NONE" Then
-            Call gf_EPLSLIO_TX_LEDKeep(3, anType, asColor1, asText1, asColor2, asText2, asColor3, asText3, asColor4, asText4)
-            Return False
+            Return gf_EPLSLIO_TX_LEDKeep(3, anType, asColor1, asText1, asColor2, asText2, asColor3, asText3, asColor4, asText4)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -504,11 +499,9 @@ Module modDevice_EPLS_LED_TX
                                        ByVal asColor1 As String, ByVal asText1 As String, _
                                        ByVal asColor2 As String, ByVal asText2 As String) As Boolean
 
-        ' As in gf_EPLSLED_TX_Keep, False comes back here even though the I/O controller was asked
-        ' to show the text.
+        ' As in gf_EPLSLED_TX_Keep, the I/O controller's result comes back here.
         If ComPort(Index).PortName = "NONE" Then
-            Call gf_EPLSLIO_TX_LEDShow(3, anType, asColor1, asText1, asColor2, asText2)
-            Return False
+            Return gf_EPLSLIO_TX_LEDShow(3, anType, asColor1, asText1, asColor2, asText2)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
