@@ -22,7 +22,7 @@ Public Class frmCamera_Info
 
     '폼 종료 ===========================================================================
     '=================================================================================
-    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.Closing
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
     '=================================================================================

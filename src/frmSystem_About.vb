@@ -21,7 +21,7 @@ Public Class frmSystem_About
     ''' <summary>
     ''' Clears the flag so a reused instance fills its labels again when next shown.
     ''' </summary>
-    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.Closing
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             ' 로그 처리
             gf_Log_Keep(SectionName, "폼화면 닫기를 시작하였습니다.")
