@@ -63,7 +63,12 @@ Public Class EngineTests
                                        Next
                                    End Sub
             timer.Start()
+            ' The dialog opens in the current folder; Mono's thumbnail thread for the photos there
+            ' can deadlock its close, so it opens in an empty one.
+            Dim folder As String = Environment.CurrentDirectory
+            Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
             main.cmdEngine.PerformClick()
+            Environment.CurrentDirectory = folder
             timer.Dispose()
             Assert.That(gsPlateFilePath, [Is].EqualTo(path))
             If plate = "" Then
