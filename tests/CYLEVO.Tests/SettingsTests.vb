@@ -210,6 +210,7 @@ Public Class SettingsTests
             said.AddRange(Messages)
         Next
         Dim up = {LanPort(1).PortStatus, LanPort(3).PortStatus, f.cmdLanOpen1.Enabled, f.cmdIOBOpen.Enabled}
+        LanPort(1).PortClose() : LanPort(3).PortClose() ' else their receive threads outlive the run
         l.Stop()
         Assert.That(said, [Is].EqualTo({"OK정보", "OK정보"}))
         Assert.That(up, [Is].EqualTo({True, True, False, False}))
