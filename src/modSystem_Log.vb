@@ -129,14 +129,17 @@ Module modSystem_Log
         Dim lstrArguments As String = String.Empty
 
         Try
-            ' This yields <folder>yyyy\MM\, the same layout gf_Log_Keep writes to. If that folder
-            ' does not exist yet, the shell start throws and the message box shows it.
-            lstrArguments = gsLogFold & _
+            ' This yields <folder>yyyy\MM, the folder gf_Log_Keep writes to (under Mono "\" is part of
+            ' the file name, so it is the folder holding the log file). On Unix the desktop's file
+            ' manager gets it through xdg-open. If the folder (Windows) or xdg-open (no desktop) is
+            ' missing, the start throws and the message box shows it.
+            lstrArguments = Path.GetDirectoryName(Path.GetFullPath(gsLogFold & _
                             Format(Now, "yyyy") & "\" & _
-                            Format(Now, "MM") & "\"
+                            Format(Now, "MM") & "\"))
             With New Process
                 .StartInfo.UseShellExecute = True
                 .StartInfo.FileName = lstrArguments
+                If Environment.OSVersion.Platform = PlatformID.Unix Then .StartInfo.FileName = "xdg-open" : .StartInfo.Arguments = """" & lstrArguments & """"
                 .Start()
             End With
 
