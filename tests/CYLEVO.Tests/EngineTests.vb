@@ -16,17 +16,6 @@ Public Class EngineTests
         gsGateCode = savedGate
     End Sub
 
-    ''' <summary> Draws text in black on a white 1280x960 photo at (x, y) and returns its path. </summary>
-    Private Function Photo(text As String, Optional x As Integer = 300, Optional y As Integer = 400) As String
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "plate_" & Guid.NewGuid().ToString("N") & ".jpg")
-        Using bmp As New Drawing.Bitmap(1280, 960), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp), f As New Drawing.Font("NanumGothic", 72, Drawing.FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
-            g.Clear(Drawing.Color.White)
-            g.DrawString(text, f, Drawing.Brushes.Black, x, y)
-            bmp.Save(path, Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
-        Return path
-    End Function
-
     Private Function Read(text As String) As Boolean
         gf_Engine_Clear()
         gsPlateFilePath = Photo(text)

@@ -2,7 +2,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Test helper: runs the program's UI code on this thread while closing the message boxes it shows,
-''' and pumps the message loop until a condition holds.
+''' pumps the message loop until a condition holds, and draws plate photos.
 ''' </summary>
 Public Module UiHelper
 
@@ -38,6 +38,17 @@ Public Module UiHelper
             Thread.Sleep(20)
         End While
         Return condition()
+    End Function
+
+    ''' <summary> Draws text in black on a white 1280x960 photo at (x, y) and returns its path (path, or a new temporary file). </summary>
+    Public Function Photo(text As String, Optional x As Integer = 300, Optional y As Integer = 400, Optional path As String = Nothing) As String
+        If path Is Nothing Then path = IO.Path.Combine(IO.Path.GetTempPath(), "plate_" & Guid.NewGuid().ToString("N") & ".jpg")
+        Using bmp As New Drawing.Bitmap(1280, 960), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp), f As New Drawing.Font("NanumGothic", 72, Drawing.FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
+            g.Clear(Drawing.Color.White)
+            g.DrawString(text, f, Drawing.Brushes.Black, x, y)
+            bmp.Save(path, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Return path
     End Function
 
 End Module
