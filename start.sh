@@ -1,7 +1,7 @@
 #!/bin/bash
 # Builds CYLEVO and starts it with every stand-in from stubs/: the I/O board (COM1) and LED sign
 # (COM2), the two parking hosts (127.0.0.1:5001, 5002), the LAN I/O controller (5003) and the
-# camera, which sees scene.jpg beside CYLEVO.exe. The settings in settings/ are copied beside
+# camera, which sees scene.jpg beside CYLEVO.exe. The settings in src/Settings/ are copied beside
 # CYLEVO.exe where none exist yet. The stand-ins' output goes to stubs-*.log there.
 # Needs a display (DISPLAY) with a window manager and MariaDB set up as in README.
 set -e
@@ -12,7 +12,7 @@ dotnet build "$root/stubs/SerialDevices/SerialDevices.vbproj" -v q -nologo
 dotnet build "$root/stubs/LanDevices/LanDevices.vbproj" -v q -nologo
 gcc -shared -fPIC -o "$root/stubs/ptyserial/libptyserial.so" "$root/stubs/ptyserial/ptyserial.c" -ldl
 cd "$out"
-for f in "$root"/settings/*.ini; do cp -n "$f" "Ini\\$(basename "$f")"; done
+for f in "$root"/src/Settings/*.ini; do cp -n "$f" "Ini\\$(basename "$f")"; done
 pids=()
 trap 'kill "${pids[@]}" 2>/dev/null' EXIT
 for d in board sign; do

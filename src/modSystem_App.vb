@@ -188,6 +188,9 @@ Module modSystem_App
 			If (gf_Fold_Exists(gsAppPath & "Ini\") = False) Then
 				gf_Fold_Create(gsAppPath & "Ini\")
 			End If
+			If (gf_Fold_Exists(gsAppPath & "res\") = False) Then
+				gf_Fold_Create(gsAppPath & "res\")
+			End If
 
 			gf_App_Path = True
 

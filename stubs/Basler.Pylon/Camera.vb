@@ -181,13 +181,13 @@ Namespace Basler.Pylon
         End Function
     End Class
 
-    ' One frame: the scene file as it is now, 24 bits per pixel; no frame while the file is missing.
+    ' One frame: the scene file as it is now, 24 bits per pixel; a dark frame while the file is missing.
     Friend Class GrabResult
         Implements IGrabResult
         Friend ReadOnly Frame As Bitmap
 
         Friend Sub New(scene As String)
-            If Not File.Exists(scene) Then Return
+            If Not File.Exists(scene) Then Frame = New Bitmap(1280, 960, PixelFormat.Format24bppRgb) : Return
             Using source As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(scene)))
                 Frame = New Bitmap(source.Width, source.Height, PixelFormat.Format24bppRgb)
                 Using g As Graphics = Graphics.FromImage(Frame)

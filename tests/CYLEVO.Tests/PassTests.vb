@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Whole car passes: the shipped settings (settings/, LAN ports moved to 5101-5103), every stand-in
+''' Whole car passes: the shipped settings (src/Settings/, LAN ports moved to 5101-5103), every stand-in
 ''' running and the main window started behind the licence check; then the rules a pass rests on.
 ''' </summary>
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
@@ -34,12 +34,12 @@ Public Class PassTests
         main.Form_Stop()
         Saved = Directory.GetFiles(gsAppPath).Where(Function(f) Path.GetFileName(f).StartsWith("Ini\")).ToDictionary(Function(f) f, Function(f) File.ReadAllBytes(f))
         For Each f As String In Saved.Keys : File.Delete(f) : Next
-        For Each f As String In Directory.GetFiles(Path.Combine(gsAppPath, "../../../../../settings"), "*.ini")
+        For Each f As String In Directory.GetFiles(Path.Combine(gsAppPath, "../../../../../src/Settings"), "*.ini")
             File.Copy(f, gsAppPath & "Ini\" & Path.GetFileName(f))
         Next
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_LINE1", CStr(Line1))
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_SCENE", Scene)
-        ' An empty road until a car comes: without a scene the camera gives no frame.
+        ' An empty road until a car comes.
         Photo("", path:=Scene)
         For Each d As String() In {({"board", "SerialDevices.exe board"}), ({"sign", "SerialDevices.exe sign"}),
                                    ({"host1", "LanDevices.exe host 5101"}), ({"host2", "LanDevices.exe host 5102"}), ({"lio", "LanDevices.exe lio 5103"})}
