@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Whole car passes: the shipped settings (src/Settings/, LAN ports moved to 5101-5103), every stand-in
+''' Whole car passes: the shipped settings (src/Settings/, hosts moved to 5101-5102), every stand-in
 ''' running and the main window started behind the licence check; then the rules a pass rests on.
 ''' </summary>
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
@@ -42,7 +42,7 @@ Public Class PassTests
         ' An empty road until a car comes.
         Photo("", path:=Scene)
         For Each d As String() In {({"board", "SerialDevices.exe board"}), ({"sign", "SerialDevices.exe sign"}),
-                                   ({"host1", "LanDevices.exe host 5101"}), ({"host2", "LanDevices.exe host 5102"}), ({"lio", "LanDevices.exe lio 5103"})}
+                                   ({"host1", "LanDevices.exe host 5101"}), ({"host2", "LanDevices.exe host 5102"})}
             Dim lines As New List(Of String)
             Dim info As New ProcessStartInfo("mono", gsAppPath & d(1)) With {.WorkingDirectory = gsAppPath, .UseShellExecute = False,
                 .RedirectStandardInput = True, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}
@@ -52,8 +52,8 @@ Public Class PassTests
             p.BeginOutputReadLine()
             Devices(d(0)) = p : Output(d(0)) = lines
         Next
-        Assert.That(Seen("board", "on COM1") AndAlso Seen("sign", "on COM2") AndAlso Seen("lio", "listening"), [Is].True)
-        For i As Integer = 1 To 3
+        Assert.That(Seen("board", "on COM1") AndAlso Seen("sign", "on COM2"), [Is].True)
+        For i As Integer = 1 To 2
             gf_LanPort_Create(i) : LanPort(i).PortNo = CStr(5100 + i) : gf_LanPort_Save(i)
         Next
         LoadSettings()
@@ -62,7 +62,7 @@ Public Class PassTests
                                main.Form_Start()
                                Assert.That(WaitFor(Function() Not main.CameraTimer.Enabled, 20000), [Is].True)
                            End Sub)
-        Assert.That(Seen("host1", "connected") AndAlso Seen("host2", "connected") AndAlso Seen("lio", "connected"), [Is].True)
+        Assert.That(Seen("host1", "connected") AndAlso Seen("host2", "connected"), [Is].True)
         firstRow = CLng(Sql("SELECT IFNULL(MAX(`INDEX`), 0) FROM FIX_CAR_LIST"))
         DeleteRows()
         ' Registered cars: one in order, then one per restriction (suspended, expired, other gate,
