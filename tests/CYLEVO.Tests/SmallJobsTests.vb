@@ -106,12 +106,7 @@ Public Class SmallJobsTests
     ''' camera's Line1; the camera sees a plate. Returns the list of camera reports ("SAVE").
     ''' </summary>
     Private Function CameraOnLoop() As List(Of String)
-        Dim scene As String = Path.Combine(Path.GetTempPath(), "cylevo-small-scene.jpg")
-        Using bmp As New Bitmap(1280, 960), g As Graphics = Graphics.FromImage(bmp), ft As New Font("NanumGothic", 72, FontStyle.Bold, GraphicsUnit.Pixel)
-            g.Clear(Color.White)
-            g.DrawString("12가3456", ft, Brushes.Black, 300, 400)
-            bmp.Save(scene, Imaging.ImageFormat.Jpeg)
-        End Using
+        Dim scene As String = Photo("12가3456", path:=Path.Combine(Path.GetTempPath(), "cylevo-small-scene.jpg"))
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_SCENE", scene)
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_LINE1", "47201")
         Dim com As String = ComPort(1).PortName, serial As String = CameraPort.SerialCode, gate As String = gsGateCode, checking As Boolean = Main.CheckTimer.Enabled
