@@ -25,10 +25,7 @@ Public Class DatabaseTests
         Sql(carSql, "7001", PlateA, "한빛물산", "총무팀", "홍길동")
         Sql(carSql, "7002", PlateB, "다온상사", "영업팀", "김철수")
         ' The screens open from buttons the lock screen shows after the password.
-        main.cmdLock.PerformClick()
-        Dim lock As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
-        lock.txtPass.Text = gsAppPass
-        lock.cmdUnlock.PerformClick()
+        Lock(gsAppPass)
     End Sub
 
     <OneTimeTearDown>
@@ -39,8 +36,7 @@ Public Class DatabaseTests
         gf_Database_Init()
         gf_Database_Load()
         gsLookName = lookBefore
-        main.cmdLock.PerformClick()
-        Global.CYLEVO.My.MyProject.Forms.frmApp_Lock.cmdLock.PerformClick()
+        Lock(Nothing)
     End Sub
 
     Private Shared Sub Sql(text As String, ParamArray values() As Object)

@@ -28,10 +28,7 @@ Public Class EngineTests
         Dim main As frmApp_Main = Global.CYLEVO.My.MyProject.Forms.frmApp_Main
         RunClosingMessages(Sub() main.Show())
         Assert.That(WaitFor(Function() main.FormTimer IsNot Nothing), [Is].True)
-        Dim lock As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
-        main.cmdLock.PerformClick()
-        lock.txtPass.Text = gsAppPass
-        lock.cmdUnlock.PerformClick()
+        Lock(gsAppPass)
         grPlateArea = New RECT()
         gsGateCode = "01"
 
@@ -71,8 +68,7 @@ Public Class EngineTests
                 Assert.That(main.txtHeight.Text, Does.Match("^[1-9][0-9]+ pixel$"))
             End If
         Next
-        main.cmdLock.PerformClick()
-        Global.CYLEVO.My.MyProject.Forms.frmApp_Lock.cmdLock.PerformClick()
+        Lock(Nothing)
     End Sub
 
     <Test>

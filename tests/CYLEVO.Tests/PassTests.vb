@@ -179,10 +179,7 @@ Public Class PassTests
             End If
         Next
         ' 입출입 (shown once the lock is released) lists the three passes.
-        Dim lock As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
-        main.cmdLock.PerformClick()
-        lock.txtPass.Text = gsAppPass
-        lock.cmdUnlock.PerformClick()
+        Lock(gsAppPass)
         RunClosingMessages(Sub()
                                main.cmdHistory.PerformClick()
                                Global.CYLEVO.My.MyProject.Forms.frmSystem_History.cmdLoad.PerformClick()
@@ -191,8 +188,7 @@ Public Class PassTests
         Dim listed = history.grdList.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("data_car_num").Value) & " " & CStr(r.Cells("data_state").Value)).ToList()
         Assert.That(listed, Has.Member(Registered & " 정상").And.Member(Unknown & " 미등록").And.Member("0000 미인식"))
         history.cmdClose.PerformClick()
-        main.cmdLock.PerformClick()
-        lock.cmdLock.PerformClick()
+        Lock(Nothing)
     End Sub
 
     <Test>

@@ -72,24 +72,6 @@ Public Class SettingsTests
         Return File.ReadAllText(gsAppPath & "Ini\" & name)
     End Function
 
-    ''' <summary> Shows the lock window from the main window and presses 해제 with pass, or 잠금 when pass is Nothing. </summary>
-    Private Function Lock(pass As String) As frmApp_Lock
-        RunClosingMessages(Sub() Main.cmdLock.PerformClick())
-        Dim lk As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
-        WaitFor(Function() lk.Visible)
-        If pass Is Nothing Then lk.cmdLock.PerformClick() Else lk.txtPass.Text = pass : lk.cmdUnlock.PerformClick()
-        Return lk
-    End Function
-
-    ''' <summary> Opens 환경설정 as a user does: unlock with the current password, then the settings button. </summary>
-    Private Function OpenSettings() As frmSystem_Settings
-        If Not Main.cmdSettings.Visible Then Lock(gsAppPass)
-        RunClosingMessages(Sub() Main.cmdSettings.PerformClick())
-        Dim f As frmSystem_Settings = Global.CYLEVO.My.MyProject.Forms.frmSystem_Settings
-        Assert.That(WaitFor(Function() f.Visible), [Is].True)
-        Return f
-    End Function
-
     Private Shared Function Find(parent As Control, name As String) As Control
         Return parent.Controls.Find(name, True)(0)
     End Function

@@ -48,24 +48,6 @@ Public Class SmallJobsTests
         Devices.Clear()
     End Sub
 
-    Private Function Lock(pass As String) As frmApp_Lock
-        RunClosingMessages(Sub() Main.cmdLock.PerformClick())
-        Dim lk As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
-        WaitFor(Function() lk.Visible)
-        If pass Is Nothing Then lk.cmdLock.PerformClick() Else lk.txtPass.Text = pass : lk.cmdUnlock.PerformClick()
-        Return lk
-    End Function
-
-    ''' <summary> Unlocks, opens 환경설정 and shows the tab. </summary>
-    Private Function OpenSettings(tab As Integer) As frmSystem_Settings
-        If Not Main.cmdSettings.Visible Then Lock(gsAppPass)
-        RunClosingMessages(Sub() Main.cmdSettings.PerformClick())
-        Dim f As frmSystem_Settings = Global.CYLEVO.My.MyProject.Forms.frmSystem_Settings
-        Assert.That(WaitFor(Function() f.Visible), [Is].True)
-        RunClosingMessages(Sub() f.tabMenu.SelectedIndex = tab)
-        Return f
-    End Function
-
     ''' <summary> Clicks the button and returns the message boxes it showed. </summary>
     Private Shared Function Click(b As Button) As List(Of String)
         Dim said As New List(Of String)

@@ -2,7 +2,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Test helper: runs the program's UI code on this thread while closing the message boxes it shows,
-''' pumps the message loop until a condition holds, and draws plate photos.
+''' pumps the message loop until a condition holds, unlocks and opens the settings as a user does, and draws plate photos.
 ''' </summary>
 Public Module UiHelper
 
@@ -38,6 +38,25 @@ Public Module UiHelper
             Thread.Sleep(20)
         End While
         Return condition()
+    End Function
+
+    ''' <summary> Shows the lock window from the main window and presses 해제 with pass, or 잠금 when pass is Nothing. </summary>
+    Public Function Lock(pass As String) As frmApp_Lock
+        RunClosingMessages(Sub() Global.CYLEVO.My.MyProject.Forms.frmApp_Main.cmdLock.PerformClick())
+        Dim lk As frmApp_Lock = Global.CYLEVO.My.MyProject.Forms.frmApp_Lock
+        WaitFor(Function() lk.Visible)
+        If pass Is Nothing Then lk.cmdLock.PerformClick() Else lk.txtPass.Text = pass : lk.cmdUnlock.PerformClick()
+        Return lk
+    End Function
+
+    ''' <summary> Opens 환경설정 as a user does: unlock with the current password, the settings button, then the tab if one is given. </summary>
+    Public Function OpenSettings(Optional tab As Integer = -1) As frmSystem_Settings
+        If Not Global.CYLEVO.My.MyProject.Forms.frmApp_Main.cmdSettings.Visible Then Lock(gsAppPass)
+        RunClosingMessages(Sub() Global.CYLEVO.My.MyProject.Forms.frmApp_Main.cmdSettings.PerformClick())
+        Dim f As frmSystem_Settings = Global.CYLEVO.My.MyProject.Forms.frmSystem_Settings
+        Assert.That(WaitFor(Function() f.Visible), [Is].True)
+        If tab >= 0 Then RunClosingMessages(Sub() f.tabMenu.SelectedIndex = tab)
+        Return f
     End Function
 
     ''' <summary> Draws text in black on a white 1280x960 photo at (x, y) and returns its path (path, or a new temporary file). </summary>
