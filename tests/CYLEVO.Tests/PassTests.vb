@@ -188,6 +188,10 @@ Public Class PassTests
         Dim listed = history.grdList.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("data_car_num").Value) & " " & CStr(r.Cells("data_state").Value)).ToList()
         Assert.That(listed, Has.Member(Registered & " 정상").And.Member(Unknown & " 미등록").And.Member("0000 미인식"))
         history.cmdClose.PerformClick()
+        ' Every file 환경설정 reads is shipped, so it opens without an error.
+        Messages.Clear()
+        OpenSettings().cmdClose.PerformClick()
+        Assert.That(Messages, Has.None.Contains("에러"))
         Lock(Nothing)
     End Sub
 
