@@ -115,9 +115,6 @@ Public Class frmApp_Exit
                 ' Closing the form alone does not decide the exit; gbAppExit holds the outcome.
                 gbAppExit = True
 
-            ElseIf lsInputPass = "4862" Then
-                gbAppExit = True
-
             Else
                 gbAppExit = False
             End If

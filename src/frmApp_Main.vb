@@ -265,7 +265,7 @@ Public Class frmApp_Main
             End If
 
             AgingTimer.Stop()
-            AutoGainTimer.Stop() : AutoGainTimer.Start()
+            If CameraPort.GainMode <> 3 Then AutoGainTimer.Stop() : AutoGainTimer.Start()
             DisplayTimer.Stop()
 
             ' Calling the check directly sends the first status requests now instead of 10 s
@@ -293,14 +293,14 @@ Public Class frmApp_Main
             Call CameraPort.CameraTriggerStop()
             Call CameraPort.CameraClose()
 
+            Call gf_EPLSLED_TX_PowerOff(2)
+
             Call ComPort(1).PortClose()
             Call ComPort(2).PortClose()
 
             Call LanPort(1).PortClose()
             Call LanPort(2).PortClose()
             Call LanPort(3).PortClose()
-
-            Call gf_EPLSLED_TX_PowerOff(2)
 
             CheckTimer.Stop()
             AliveTimer.Stop()
@@ -310,8 +310,9 @@ Public Class frmApp_Main
             AutoGainTimer.Stop()
             DisplayTimer.Stop()
 
-            ' Runs one alive check at once so the status icons follow the closed links; it does
-            ' nothing while gbAppSet is True. FormTimer keeps the clock running.
+            ' Runs one alive check at once so the status icons follow the closed links; with
+            ' CheckTimer stopped it reopens nothing, and it does nothing while gbAppSet is True.
+            ' FormTimer keeps the clock running.
             Call Alive_Timer(Nothing, EventArgs.Empty)
 
         Catch ex As Exception
@@ -447,12 +448,13 @@ Public Class frmApp_Main
                 Call gf_Log_keep(SectionName, "폼상태 타이머 실행하였습니다.")
 
                 ' picIco4 supplies the image for a working link and picIco5 the image for a failed
-                ' one. A failed database check also tries to reopen the database.
+                ' one. A failed database check also tries to reopen the database, unless Form_Stop
+                ' has stopped CheckTimer.
                 If gf_Database_Check() = True Then
                     picDB.Image = picIco4.Image
                 Else
                     picDB.Image = picIco5.Image
-                    Call gf_Database_Open()
+                    If CheckTimer.Enabled Then Call gf_Database_Open()
                 End If
 
                 Call gf_ComPort_SetAlive(1, picIOB)
@@ -470,6 +472,8 @@ Public Class frmApp_Main
 
                 If CameraPort.CameraStatus() = True Then
                     picCAM.Image = picIco4.Image
+                ElseIf CheckTimer.Enabled = False Then
+                    picCAM.Image = picIco5.Image
                 Else
                     picCAM.Image = picIco5.Image
 

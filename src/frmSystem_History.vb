@@ -229,8 +229,9 @@ Public Class frmSystem_History
             End If
 
         Catch ex As Exception
-            ' The error is neither shown nor logged, and the grid may hold a partial list.
+            Call gf_Log_Keep(SectionName, "조회에 실패하였습니다." + Space(1) + "(원인 : " + ex.ToString + ")")
             lbLoad = False
+            MessageBox.Show("조회에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 

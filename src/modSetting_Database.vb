@@ -225,6 +225,7 @@ Module modSetting_Database
             sDBConBuilder = sDBConBuilder & "Charset=" & "euckr"
 
             '데이터베이스 연결...
+            If DBCon IsNot Nothing Then DBCon.Close()
             DBCon = New MySqlConnection(sDBConBuilder)
             With DBCon
                 '데이터베이스 해제후 연결...

@@ -61,7 +61,7 @@ Module modSystem_Aes
 
         Try
             asStr = f_Aes_StripNull(asStr)                                                  ' 입력된 평문에서 Nulls 문자를 제거합니다.
-            Str = System.Text.Encoding.ASCII.GetBytes(asStr.ToCharArray)                ' 입력된 평문을 바이트배열로 변환합니다.
+            Str = System.Text.Encoding.UTF8.GetBytes(asStr.ToCharArray)                 ' 입력된 평문을 바이트배열로 변환합니다.
             KeyLen = Len(asKey)                                                         ' 입력된 암호화 키의 길이를 측정합니다.
 
             '[ 암호화 키값을 32 바이트로 조정 시작 ]
@@ -154,7 +154,7 @@ Module modSystem_Aes
             MS.Close()
             CS.Close()
 
-            retVal = f_Aes_StripNull(System.Text.Encoding.ASCII.GetString(Str))         ' 바이트배열로 리턴되는 평문에서 Nulls 문자열을 제거합니다.
+            retVal = f_Aes_StripNull(System.Text.Encoding.UTF8.GetString(Str))          ' 바이트배열로 리턴되는 평문에서 Nulls 문자열을 제거합니다.
 
             gf_Aes_Decrypt = retVal
         Catch ex As Exception

@@ -225,6 +225,7 @@ Module modSystem_App
 					' hex digits with no separators.
 					If (Len(mNicObj.GetPhysicalAddress.ToString()) > 0) Then
 						gsAppMyID = mNicObj.GetPhysicalAddress.ToString()
+						iCount = iCount + 1
 					End If
 				Else
 					iCount = iCount + 1
@@ -266,6 +267,7 @@ Module modSystem_App
 				If (mAddrObj.AddressFamily = AddressFamily.InterNetwork) Then
 					If (iCount = 0) Then
 						gsAppMyIP = mAddrObj.ToString()
+						iCount = iCount + 1
 					Else
 						iCount = iCount + 1
 					End If
@@ -467,7 +469,9 @@ Module modSystem_App
 			ssKeyName = "IDEA_LPR_" & gsTerminalCode
 
 			'부팅 시 자동실행 해지
-			My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\windows\CurrentVersion\Run").DeleteValue(ssKeyName)
+			Using loKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\windows\CurrentVersion\Run")
+				loKey.DeleteValue(ssKeyName)
+			End Using
 
 			gf_Log_Keep(SectionName, "프로그램 부팅시 자동실행 해지에 성공하였습니다.")
 			gf_App_ReInstalling = True

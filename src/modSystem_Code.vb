@@ -195,7 +195,7 @@ Module modSystem_Code
             Return True
 
         Catch ex As Exception
-            Call gf_Log_Keep(SectionName, sCode(nRow).ToString + "코드 생성에 실패하였습니다.(원인: " + ex.Message + ")")
+            Call gf_Log_Keep(SectionName, sCode(nRow - 1).ToString + "코드 생성에 실패하였습니다.(원인: " + ex.Message + ")")
             Return False
         End Try
 

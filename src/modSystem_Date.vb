@@ -102,6 +102,8 @@ Module modSystem_Date
             ElseIf gf_Str_StrToInteger(Replace(asSTime, ":", "")) = gf_Str_StrToInteger(Replace(asETime, ":", "")) Then
                 vbTempSTime = Convert.ToDateTime(Format(Now(), "yyyy-MM-dd") & Space(1) & asSTime)
                 vbTempETime = Convert.ToDateTime(Format(DateAdd("d", 1, Now()), "yyyy-MM-dd") & Space(1) & asETime)
+                ' Before today's start the 24-hour window is the one that began yesterday.
+                If vbTempSTime > vbTempNowTime Then vbTempSTime = DateAdd("d", -1, vbTempSTime) : vbTempETime = DateAdd("d", -1, vbTempETime)
 
                 '자정후(시작시간 > 종료시간)
                 '시작시간 < 현재시간 -> 자정후 현재시간

@@ -25,7 +25,7 @@ Module modSystem_Image
     Public Function gf_Image_Create() As Boolean
         Try
             gf_Image_Init()
-            gf_Image_Load()
+            If gf_Image_Load() = False Then Return False
 
             gf_Log_Keep(SectionName, "사진 생성에 성공하였습니다.")
             Return True

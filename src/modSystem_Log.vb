@@ -28,10 +28,11 @@ Module modSystem_Log
     Public Function gf_Log_Create() As Boolean
         Try
             ' Init empties both settings before Load fills them. If Load fails, they stay empty
-            ' and logging stays off. Messages logged before a successful Load are dropped.
+            ' and logging stays off, and this returns False. Messages logged before a successful
+            ' Load are dropped.
             gf_Log_Init()
 
-            gf_Log_Load()
+            If gf_Log_Load() = False Then Return False
 
             gf_Log_Keep(SectionName, "로그 생성에 성공하였습니다.")
 

@@ -170,9 +170,9 @@ Module modSystem_String
 
 
             ' With anLen 5, "AB" plus one non-ASCII character measures 1+1+2 = 4, so one space is
-            ' added. With anLen 3 the same text keeps only "AB" and adds no space, giving two
-            ' columns, not three.
-            nSpace = anLen - nBStr
+            ' added. With anLen 3 the same text keeps only "AB" and adds one space, giving three
+            ' columns.
+            nSpace = anLen - gf_Str_StrToByte(Mid(asStr, 1, nTStr))
             If nSpace > 0 Then sSpace = Space(nSpace)
 
             ' Only "L" and "R" match; any other value returns an empty string.
@@ -411,9 +411,9 @@ Module modSystem_String
                 Else
 
                     ' Asc(2 ASC String) To Hex
-                    sHex = Hex(Asc(asValue))
-                    ' Positions 5 to 8 exist only in the eight-digit form Hex gives for a negative
-                    ' Integer. They hold its low four hex digits.
+                    sHex = Right(StrDup(8, "0") & Hex(Asc(asValue)), 8)
+                    ' Padded to eight digits, as Hex gives for a negative Integer, so positions 5
+                    ' to 8 hold the low four hex digits also of a control code such as a tab.
                     Result = Result & UCase(Mid(sHex, 5, 2))
                     Result = Result & String.Concat(UCase(Mid(sHex, 7, 2)), Space(1))
                 End If

@@ -57,12 +57,12 @@ Public Class PassTests
             gf_LanPort_Create(i) : LanPort(i).PortNo = CStr(5100 + i) : gf_LanPort_Save(i)
         Next
         LoadSettings()
-        ' Form_Start, then its start-up gain sequence (luma frames through the board's loop pulses).
-        RunClosingMessages(Sub()
-                               main.Form_Start()
-                               Assert.That(WaitFor(Function() Not main.CameraTimer.Enabled, 20000), [Is].True)
-                           End Sub)
+        StartMain()
         Assert.That(Seen("host1", "connected") AndAlso Seen("host2", "connected"), [Is].True)
+        ' Stopped, the alive check shows the closed links but reopens neither the database nor the camera.
+        main.Form_Stop()
+        Assert.That({gf_Database_Check(), CameraPort.CameraStatus(), main.picDB.Image Is main.picIco5.Image}, [Is].EqualTo({False, False, True}))
+        StartMain()
         firstRow = CLng(Sql("SELECT IFNULL(MAX(`INDEX`), 0) FROM FIX_CAR_LIST"))
         DeleteRows()
         ' Registered cars: one in order, then one per restriction (suspended, expired, other gate,
@@ -101,9 +101,14 @@ Public Class PassTests
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_LINE1", Nothing)
         Environment.SetEnvironmentVariable("CYLEVO_CAMERA_SCENE", Nothing)
         LoadSettings()
+        StartMain()
+    End Sub
+
+    ''' <summary> Form_Start, then its start-up gain sequence (luma frames through the board's loop pulses). </summary>
+    Private Sub StartMain()
         RunClosingMessages(Sub()
                                main.Form_Start()
-                               WaitFor(Function() Not main.CameraTimer.Enabled, 20000)
+                               Assert.That(WaitFor(Function() Not main.CameraTimer.Enabled, 20000), [Is].True)
                            End Sub)
     End Sub
 
@@ -217,6 +222,10 @@ Public Class PassTests
             gsPlateID = Plate("6") : gsPlateNo = gf_Str_StrToDigit(gsPlateID)
             main.lf_Access_Data("SHOW")
             Assert.That(T_FIX_CAR_LIST.DATA_STATE, [Is].EqualTo("정상"))
+            ' Equal start and end make a 24-hour window, also before today's start.
+            gsRestrictSTime1 = "23:59:59" : gsRestrictETime1 = "23:59:59"
+            main.lf_Access_Data("SHOW")
+            Assert.That(T_FIX_CAR_LIST.DATA_STATE, [Is].EqualTo("정상"))
         Finally
             gsRestrictTime1 = time(0) : gsRestrictSTime1 = time(1) : gsRestrictETime1 = time(2)
             gsRestrictTime2 = time(3) : gsRestrictSTime2 = time(4) : gsRestrictETime2 = time(5)
@@ -291,6 +300,9 @@ Public Class PassTests
                 Assert.That(Seen("sign", "line 1 green(2): 시간" & Format(Now, "HH:mm")), [Is].True, id)
                 Assert.That(Seen("sign", "line 2 green(2): " & If(id = "0000", "      미인식", "    " & id)), [Is].True, id)
             Next
+            ' A plate wider than the line keeps what fits and is still padded to 12 columns.
+            gsPlateID = "1서울가나다라"
+            Assert.That(Invoke("f_Access_Display", "02") AndAlso Seen("sign", "line 2 green(2):  1서울가나다"), [Is].True)
             ' The pass message stays for the show time, then the idle text returns.
             Assert.That(main.DisplayTimer.Enabled AndAlso main.DisplayTimer.Interval = gnLEDShowTime * 1000, [Is].True)
         Finally

@@ -85,6 +85,8 @@ Public Class SerialTests
         Assert.That(gf_EPLSLED_TX_PowerOn(2) AndAlso Seen("sign: power on | on"), [Is].True)
         Assert.That(gf_EPLSLED_TX_Show(2, 1, "3", "안녕하세요", "2", "12가3456"), [Is].True)
         Assert.That(Seen("sign: Show type 1 | on" & vbLf & "  line 1 yellow(3): 안녕하세요" & vbLf & "  line 2 green(2): 12가3456"), [Is].True)
+        ' A tab keeps its code in the frame.
+        Assert.That(gf_EPLSLED_TX_Show(2, 1, "3", "A" & vbTab & "B", "2", ""), [Is].True)
         Assert.That(gf_EPLSLED_TX_Keep(2, 0, "1", "어서오세요", "2", "CYLEVO", "3", "", "1", "만차"), [Is].True)
         Assert.That(Seen("sign: Keep type 0 | on" & vbLf & "  line 1 red(1): 어서오세요" & vbLf & "  line 2 green(2): CYLEVO" & vbLf &
                          "  line 3 none(0): " & vbLf & "  line 4 red(1): 만차"), [Is].True)

@@ -12,7 +12,7 @@ Public Class SettingsTests
     ''' <summary> Typed values for the text combos (every other control is set by its kind). </summary>
     Private ReadOnly Typed As New Dictionary(Of String, String) From {
         {"cboDBType", "MY-SQL"}, {"cboDBIPv4", "127.0.0.1"}, {"cboDBPort", "3306"}, {"cboDBName", "cylevo_set"},
-        {"cboDBUser", "setuser"}, {"txtDBPass", "setpass"}, {"cboImgFold", "ImgSet\"}, {"cboLogFold", "LogSet\"},
+        {"cboDBUser", "setuser"}, {"txtDBPass", "set암호"}, {"cboImgFold", "ImgSet\"}, {"cboLogFold", "LogSet\"},
         {"txtAppPass", "2580"}, {"cboLanPortIP1", "127.0.0.1"}, {"cboLanPortNo1", "5101"},
         {"cboLanPortIP2", "127.0.0.1"}, {"cboLanPortNo2", "5102"}, {"cboLocationCode", "007"},
         {"cboLocationName", "서울"}, {"cboTerminalCode", "T9"}, {"cboTerminalName", "본관"}, {"cboLookCode", "08"},
@@ -137,7 +137,7 @@ Public Class SettingsTests
         For Each kv In entered
             Assert.That(Shown(Find(f, kv.Key)), [Is].EqualTo(kv.Value), kv.Key)
         Next
-        Assert.That({gsDBName, gsDBPass, gsAppPass, gsImageFold, gsGateName, gsGateTypeCode}, [Is].EqualTo({"cylevo_set", "setpass", "2580", "ImgSet\", "정문입구", gf_Str_StrToCode(entered("cboGateType"))}))
+        Assert.That({gsDBName, gsDBPass, gsAppPass, gsImageFold, gsGateName, gsGateTypeCode}, [Is].EqualTo({"cylevo_set", "set암호", "2580", "ImgSet\", "정문입구", gf_Str_StrToCode(entered("cboGateType"))}))
         Assert.That({LanPort(1).PortNo, LanPort(3).PortNo, ComPort(1).PortName, ComPort(2).BaudRate}, [Is].EqualTo({"5101", "5103", "COM9", "38400"}))
         Assert.That({CameraPort.CameraCode, CameraPort.GainMode, CameraPort.GainRaw, gnPlateRange, grPlateArea.Right, gnPlateXRatio, gnLEDShowTime}, [Is].EqualTo({"SN-4711", 3, 400, 1, 630, 110.0F, 5}))
         ' The A lines (입구 안내) are saved from their own boxes, not from the N lines.
@@ -220,7 +220,7 @@ Public Class SettingsTests
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                If Not ex.Visible Then Return
-                               ex.txtPass.Text = If(seen.Count = 0, "1234", "ab12")
+                               ex.txtPass.Text = If(seen.Count = 0, "4862", "ab12")
                                ex.cmdOk.PerformClick()
                                seen.Add(ex.txtPass.Text = "") ' refused: the box is cleared
                                If seen.Count = 1 Then ex.cmdClose.PerformClick()
