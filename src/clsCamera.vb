@@ -658,10 +658,11 @@ Public Class clsCamera
             While (grabFlag)
 
                 ' Gain and exposure are written again before every frame, so changes made through
-                ' GainRaw and ExposureTimeAbs while triggering apply from the next trigger on.
+                ' GainRaw, ExposureTimeAbs and ExposureTimeRaw while triggering apply from the next
+                ' trigger on.
                 grabCamera.Parameters(PLCamera.GainRaw).TrySetValue(lnGainRaw)                             ' 게인 설정
                 grabCamera.Parameters(PLCamera.ExposureTimeAbs).TrySetValue(lnExposureTimeAbs)
-                grabCamera.Parameters(PLCamera.ExposureTimeRaw).TrySetValue(lnExposureTimeAbs)
+                grabCamera.Parameters(PLCamera.ExposureTimeRaw).TrySetValue(lnExposureTimeRaw)
 
                 ' The buffer count is set before each Start, since pylon takes it when grabbing
                 ' starts.
@@ -756,10 +757,12 @@ Public Class clsCamera
             ImageWindow.Close(0)
             grabFlag = False
             grabCamera.StreamGrabber.Stop()
-            grabThread.Join()
 
             Return True
         Catch ex As Exception
+            ' As in the trigger loop, an error ends live view with the grabber stopped.
+            grabFlag = False
+            grabCamera.StreamGrabber.Stop()
             gf_Log_Keep(SectionName, "카메라 " & lnCameraIndex & "번 라이브중 오류가 발생하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
             Return False
         End Try
@@ -963,7 +966,7 @@ Public Class clsCamera
             grabCamera.Parameters(PLCamera.ExposureMode).TrySetValue("Timed")
             grabCamera.Parameters(PLCamera.ExposureAuto).TrySetValue("Off")
             grabCamera.Parameters(PLCamera.ExposureTimeAbs).TrySetValue(lnExposureTimeAbs)
-            grabCamera.Parameters(PLCamera.ExposureTimeRaw).TrySetValue(lnExposureTimeAbs)
+            grabCamera.Parameters(PLCamera.ExposureTimeRaw).TrySetValue(lnExposureTimeRaw)
             grabCamera.Parameters(PLCamera.AcquisitionStatusSelector).TrySetValue("FrameTriggerWait")
             grabCamera.Parameters(PLCamera.LineSelector).TrySetValue("Line1")
             grabCamera.Parameters(PLCamera.LineMode).TrySetValue("Input")

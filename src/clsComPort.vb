@@ -189,10 +189,11 @@ Public Class clsComPort
                 .PortName = lsPortName
                 ' A non-numeric BaudRate or DataBits makes Integer.Parse throw; the Catch logs it
                 ' and returns False without opening the port. An empty DataBits falls back to 8.
+                ' StopBits and Parity take a value or a name ("1" or "One"); empty gives 1 and None.
                 .BaudRate = Integer.Parse(CStr(IIf(Len(lsBaudRate) > 0, lsBaudRate, 9600)))
                 .DataBits = Integer.Parse(CStr(IIf(Len(lsDataBits) > 0, lsDataBits, 8)))
-                .StopBits = IO.Ports.StopBits.One
-                .Parity = IO.Ports.Parity.None
+                .StopBits = [Enum].Parse(GetType(IO.Ports.StopBits), CStr(IIf(Len(lsStopBits) > 0, lsStopBits, "One")))
+                .Parity = [Enum].Parse(GetType(IO.Ports.Parity), CStr(IIf(Len(lsParity) > 0, lsParity, "None")))
                 .ReadBufferSize = 1024
                 .WriteBufferSize = 1024
                 .ReadTimeout = 500
@@ -362,12 +363,13 @@ Public Class clsComPort
                             ' 02 keep being appended to it. Example: 02 41 03 shows "02 41 03 ".
                             Case "03"           'ETX : 마지막
                                 ' DataReceived runs on a thread owned by SerialPort, not the UI
-                                ' thread, so the text box is updated through Invoke, which waits
-                                ' until DataEvent finishes. If TxtBox was never set, the call
+                                ' thread, so the text box is updated through BeginInvoke, which
+                                ' does not wait for DataEvent, so a PortClose on the UI thread
+                                ' cannot deadlock with it. If TxtBox was never set, the call
                                 ' throws and the Catch logs it, losing the rest of this batch of
                                 ' bytes.
                                 Dim handler As New DataReceiveDelegate(AddressOf DataEvent)
-                                loTxtBox.Invoke(handler, lsRXData)
+                                loTxtBox.BeginInvoke(handler, lsRXData)
                         End Select
 
                     ' Port 2 frames open with 10 02 and close with 10 03. Right(lsRXData, 6) is
@@ -383,7 +385,7 @@ Public Class clsComPort
                                 lsRXData &= "10 " & lsTmpData
                             Case "10 03"           'ETX : 마지막
                                 Dim handler As New DataReceiveDelegate(AddressOf DataEvent)
-                                loTxtBox.Invoke(handler, lsRXData)
+                                loTxtBox.BeginInvoke(handler, lsRXData)
                         End Select
                 End Select
             Next

@@ -206,6 +206,7 @@ Public Class clsLanPort
                 Return False
             End If
         Catch ex As Exception
+            LanSocket?.Close()
             gf_Log_Keep(SectionName, "LAN포트 " & lnPortIndex & "번 연결에 실패하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
             Return False
         End Try
@@ -220,7 +221,8 @@ Public Class clsLanPort
 
             ' Waits at most 1.5 s. If the connection is still pending, Connected stays False and
             ' the socket is closed. A refusal that returns sooner makes Wait throw, and a host
-            ' name or non-numeric port makes the parse throw; the Catch logs all of these.
+            ' name or non-numeric port makes the parse throw; the Catch closes the socket and logs
+            ' all of these.
             LanSocket.ConnectAsync(IPAddress.Parse(lsPortIP), CInt(lsPortNo)).Wait(1500)
 
             lbPortOpen = LanSocket.Connected
@@ -244,6 +246,7 @@ Public Class clsLanPort
             End If
 
         Catch ex As Exception
+            LanSocket?.Close()
             gf_Log_Keep(SectionName, "LAN포트 " & lnPortIndex & "번 연결에 실패하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
         End Try
     End Sub
@@ -432,8 +435,12 @@ Public Class clsLanPort
                             Dim handler As New DataReceiveDelegate(AddressOf DataEvent)
                             ' Called on the receive thread, so the text box is updated through
                             ' Invoke, which waits for DataEvent to finish. Errors here, including
-                            ' an unset TxtBox, are dropped by the empty Catch and reading goes on.
-                            loTxtBox.Invoke(handler, lsRXData)
+                            ' an unset TxtBox, are logged and the rest of the bytes are read on.
+                            Try
+                                loTxtBox.Invoke(handler, lsRXData)
+                            Catch ex As Exception
+                                gf_Log_Keep(SectionName, "LAN포트 " & lnPortIndex & "번 수신에 실패하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
+                            End Try
                     End Select
                 Next
 

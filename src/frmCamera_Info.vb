@@ -56,13 +56,13 @@ Public Class frmCamera_Info
     Private Sub cmdClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClipboard.Click
         Dim sStr As String = String.Empty
         ' Every line, the last included, ends with a newline. An empty list yields an empty
-        ' string.
+        ' string, which only clears the clipboard.
         For i As Integer = 0 To lstLog.Items.Count - 1
             sStr = sStr & lstLog.Items(i).ToString & vbNewLine
         Next
 
         Call Clipboard.Clear()
-        Call Clipboard.SetText(sStr)
+        If sStr.Length > 0 Then Call Clipboard.SetText(sStr)
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click

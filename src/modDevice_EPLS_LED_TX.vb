@@ -446,10 +446,10 @@ Module modDevice_EPLS_LED_TX
             ' 90행
             sCount = 57
             tCount = 105
-            ' Nothing limits the text length. A longer line writes into the areas after its own,
-            ' and writing beyond index 119 throws, which the Catch logs as a failed send and
-            ' returns False.
+            ' The last line stops at its 12 bytes (text up to index 117), so a longer text
+            ' cannot spill into line one's text or the frame end.
             For tmpS = 1 To asText4.Length
+                If tCount + IIf(gf_Str_ChkToUnicode(Mid(asText4, tmpS, 1)), 2, 1) > 117 Then Exit For
 
                 If (gf_Str_ChkToUnicode(Mid(asText4, tmpS, 1)) = False) Then
 
@@ -629,7 +629,9 @@ Module modDevice_EPLS_LED_TX
             ' 46행
             sCount = 33
             tCount = 57
+            ' As in the four-line frame, the last line stops at its 12 bytes (text up to 69).
             For tmpS = 1 To asText2.Length
+                If tCount + IIf(gf_Str_ChkToUnicode(Mid(asText2, tmpS, 1)), 2, 1) > 69 Then Exit For
 
                 If (gf_Str_ChkToUnicode(Mid(asText2, tmpS, 1)) = False) Then
 

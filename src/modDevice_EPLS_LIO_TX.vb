@@ -617,7 +617,9 @@ Module modDevice_EPLS_LIO_TX
 
             nText = 75
             nColor = 87
+            ' The last line stops at its 12 text bytes (up to index 99), before the frame end.
             For nOrder = 1 To asText4.Length
+                If nColor + IIf(gf_Str_ChkToUnicode(Mid(asText4, nOrder, 1)), 2, 1) > 99 Then Exit For
                 If gf_Str_ChkToUnicode(Mid(asText4, nOrder, 1)) = False Then
                     nText = nText + 1
                     bytPacketData(nText) = nColor4
@@ -759,7 +761,9 @@ Module modDevice_EPLS_LIO_TX
 
             nText = 27
             nColor = 39
+            ' The last line stops at its 12 text bytes (up to index 51), before the frame end.
             For nOrder = 1 To asText2.Length
+                If nColor + IIf(gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)), 2, 1) > 51 Then Exit For
                 If gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)) = False Then
                     nText = nText + 1
                     bytPacketData(nText) = nColor2

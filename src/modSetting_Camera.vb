@@ -469,6 +469,8 @@ Module modSetting_Camera
 
         Dim sPath As String = CameraPort.FilePath
         Dim Luma As Long
+        Dim srcImage As Image = Nothing
+        Dim srcBitmap As Bitmap = Nothing
 
         Try
 
@@ -477,9 +479,9 @@ Module modSetting_Camera
             gf_Log_Keep(SectionName, "카메라 자동 밝기 측정을 실행하였습니다.")
 
             ' Image.FromFile keeps the file open until srcImage is disposed.
-            Dim srcImage As Image = Image.FromFile(sPath)
+            srcImage = Image.FromFile(sPath)
 
-            Dim srcBitmap As New Bitmap(srcImage)
+            srcBitmap = New Bitmap(srcImage)
 
             ' Lock the bitmap's bits.  
             Dim rect As New Rectangle(0, 0, srcBitmap.Width, srcBitmap.Height)
@@ -525,20 +527,20 @@ Module modSetting_Camera
                 nTemp_Size = bmpData.Stride * Y
                 For iW = Left To Right
 
-                    R1 = rgbValues(nTemp_Size + iW * 3 + 0)
+                    ' A 24-bit pixel is stored blue, green, red.
+                    B1 = rgbValues(nTemp_Size + iW * 3 + 0)
                     G1 = rgbValues(nTemp_Size + iW * 3 + 1)
-                    B1 = rgbValues(nTemp_Size + iW * 3 + 2)
-                    ' Weighted sum of the three bytes at offsets 0, 1 and 2. Bytes 100, 150, 200
-                    ' give 30 + 88.5 + 22 = 140.5, which CInt rounds to even, so 140.
+                    R1 = rgbValues(nTemp_Size + iW * 3 + 2)
+                    ' Weighted sum of red, green and blue. Red 100, green 150, blue 200 give
+                    ' 30 + 88.5 + 22 = 140.5, which CInt rounds to even, so 140.
                     LumaTmp = CInt((R1 * 0.3 + G1 * 0.59 + B1 * 0.11))
                     LumaSum = LumaSum + LumaTmp
                 Next
             Next
-            ' The "/" is floating point and CLng rounds the result. For Top 100, Bottom 200, Left
-            ' 50, Right 350 the sum is divided by 100 * 300 = 30000. When Top equals Bottom or
-            ' Left equals Right the divisor is 0, CLng of the result throws, and the function
-            ' returns False.
-            Luma = CLng(LumaSum / (Math.Abs((Bottom - Top)) * Math.Abs((Right - Left))))
+            ' The "/" is floating point and CLng rounds the result. The bounds are inclusive, so
+            ' for Top 100, Bottom 200, Left 50, Right 350 the sum is divided by the 101 * 301
+            ' pixels summed.
+            Luma = CLng(LumaSum / ((Math.Abs((Bottom - Top)) + 1) * (Math.Abs((Right - Left)) + 1)))
             CameraPort.Luma = CInt(Luma)
 
 
@@ -551,6 +553,8 @@ Module modSetting_Camera
 
         Catch ex As Exception
             gf_Log_Keep(SectionName, "카메라 자동 밝기 측정에 실패하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
+            srcImage?.Dispose()
+            srcBitmap?.Dispose()
             Return False
         End Try
 

@@ -323,7 +323,6 @@ Read_INI:
             ObjComboBox.Items.Add(7)
             ObjComboBox.Items.Add(6)
             ObjComboBox.Items.Add(5)
-            ObjComboBox.Items.Add(4)
             ' Index 0 selects 8.
             ObjComboBox.SelectedIndex = 0
             Obj = Nothing

@@ -202,8 +202,8 @@ Module modSetting_Engine
 
             'Step.02 번호판 엔진 생성
             Call gf_Engine_Init()
-            Call gf_Engine_Load()
-            Call gf_Engine_Open()
+            Result = gf_Engine_Load()
+            If (gf_Engine_Open() = False) Or (Result = False) Then Result = False : Exit Try
 
             ''------------------------------------------------------------------------------------------------------------------------
             ''Step.04 번호판 엔진 로그정보 생성
@@ -711,8 +711,8 @@ Module modSetting_Engine
                 End Select
 
                 ' From here on each matching rule overwrites gsPlateName, so the last rule that
-                ' matches wins. Reordering these blocks changes the result for IDs that match more
-                ' than one.
+                ' matches wins, except that the military rule leaves 국기 as it is. Reordering these
+                ' blocks changes the result for IDs that match more than one.
                 If (InStr(gsPlateID, "영사")) Then
                     gsPlateName = "영사"
                 End If
@@ -731,9 +731,7 @@ Module modSetting_Engine
 
                 If (InStr(gsPlateID, "국기")) Then
                     gsPlateName = "국기"
-                End If
-
-                If (InStr(gsPlateID, "국") Or InStr(gsPlateID, "합") Or InStr(gsPlateID, "육") Or InStr(gsPlateID, "해") Or InStr(gsPlateID, "공")) Then
+                ElseIf (InStr(gsPlateID, "국") Or InStr(gsPlateID, "합") Or InStr(gsPlateID, "육") Or InStr(gsPlateID, "해") Or InStr(gsPlateID, "공")) Then
                     gsPlateName = "군용"
                 End If
 
@@ -814,6 +812,7 @@ Module modSetting_Engine
             ' created with.
             grabPen.Color = Color.Green
             grabGrapic.DrawRectangle(grabPen, grPlateRect.Left, grPlateRect.Top, grPlateRect.Right - grPlateRect.Left, grPlateRect.Bottom - grPlateRect.Top)
+            grabGrapic.Dispose()
 
 
             With frmApp_Main.picCamera

@@ -128,4 +128,30 @@ Public Class CameraTests
         Assert.That(CameraPort.Grab, [Is].EqualTo("SAVE"))
     End Sub
 
+    <Test>
+    Public Sub LiveViewEndsItsThreadOnStop()
+        CameraPort.SerialCode = Serial
+        Try
+            Assert.That(CameraPort.CameraOpen() And CameraPort.CameraLiveStart(), [Is].True)
+            WaitFor(Function() False, 500)
+            Assert.That(CameraPort.CameraLiveStop(), [Is].True)
+            Dim live = CType(GetType(clsCamera).GetField("grabThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CameraPort), Threading.Thread)
+            Assert.That(live.Join(3000), [Is].True)
+        Finally
+            CameraPort.CameraClose()
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub InfoCopiesAnEmptyListWithoutError()
+        Dim info As frmCamera_Info = Global.CYLEVO.My.MyProject.Forms.frmCamera_Info
+        info.Show()
+        Try
+            info.lstLog.Items.Clear()
+            Assert.DoesNotThrow(Sub() info.cmdClipboard.PerformClick())
+        Finally
+            info.Close()
+        End Try
+    End Sub
+
 End Class

@@ -72,6 +72,21 @@ Public Class EngineTests
     End Sub
 
     <Test>
+    Public Sub EngineIsCreatedOnlyWithItsSettings()
+        Dim ini As String = gsAppPath & "Ini\ENGINE.ini"
+        Dim kept As Byte() = If(File.Exists(ini), File.ReadAllBytes(ini), Nothing)
+        Try
+            File.Delete(ini)
+            Assert.That(gf_Engine_Create(), [Is].False)
+            File.Copy(Path.Combine(gsAppPath, "../../../../../src/Settings/ENGINE.ini"), ini)
+            Assert.That(gf_Engine_Create(), [Is].True)
+        Finally
+            If kept Is Nothing Then File.Delete(ini) Else File.WriteAllBytes(ini, kept)
+            gf_Engine_Create()
+        End Try
+    End Sub
+
+    <Test>
     Public Sub EngineGivesTheBoxAndKeepsToTheSearchArea()
         grPlateArea = New RECT With {.Left = 200, .Top = 300, .Right = 1000, .Bottom = 600}
         Assert.That(Read("12가3456"), [Is].True)

@@ -93,6 +93,19 @@ Public Class SerialTests
     End Sub
 
     <Test>
+    Public Sub PortOpensWithItsStopBitsAndParity()
+        Dim port = Function() CType(GetType(clsComPort).GetField("ComPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ComPort(2)), IO.Ports.SerialPort)
+        Try
+            ComPort(2).StopBits = "2" : ComPort(2).Parity = "2"
+            Assert.That(ComPort(2).PortOpen(), [Is].True)
+            Assert.That({port().StopBits, port().Parity}, [Is].EqualTo({IO.Ports.StopBits.Two, IO.Ports.Parity.Even}))
+        Finally
+            ComPort(2).StopBits = "1" : ComPort(2).Parity = "0"
+            ComPort(2).PortOpen()
+        End Try
+    End Sub
+
+    <Test>
     Public Sub ReceiveParsersOtherBranches()
         ' Error result, unknown status code (still alive), unknown command codes.
         Assert.That(gf_EPLSCIO_RX_GateUp(1, "02 22 32 31 FF 03 "), [Is].False)
