@@ -2,8 +2,6 @@ Imports System.IO.Ports
 Imports System.Net.Sockets
 Imports Basler.Pylon
 
-Imports CYLEVO.Win32.Inifile
-
 Partial Public Class frmSystem_Settings
     Inherits System.Windows.Forms.Form
 

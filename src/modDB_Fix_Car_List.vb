@@ -1,7 +1,5 @@
 Imports System.Data.OleDb
 
-Imports CYLEVO.Win32.Inifile
-
 ''' <summary>
 ''' Holds one shared record, T_FIX_CAR_LIST. Callers clear it, fill it, then call the save function,
 ''' which reads the fields as they stand at that moment.

@@ -1,6 +1,5 @@
 Option Explicit On
 Imports CYLEVO.modSystem_App
-Imports CYLEVO.modSystem_Dir
 Imports CYLEVO.modSystem_Log
 Imports CYLEVO.modSystem_String
 

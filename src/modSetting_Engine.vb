@@ -2,7 +2,7 @@ Imports System.Text
 Imports System.IO
 Imports System.Math
 Imports System.Drawing.Printing
-Imports BASLER.Pylon
+Imports Basler.Pylon
 
 Module modSetting_Engine
 #Region "번호판 엔진 제어 함수"
