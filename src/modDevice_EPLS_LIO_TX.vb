@@ -419,8 +419,8 @@ Module modDevice_EPLS_LIO_TX
             Dim nColor2 As Integer = asColor2
             Dim nColor3 As Integer = asColor3
             Dim nColor4 As Integer = asColor4
-            Dim nColor As Integer = 0
-            Dim nText As Integer = 0
+            Dim nTextPos As Integer = 0
+            Dim nColorPos As Integer = 0
             Dim nOrder As Integer = 0
             Dim sHexData As String = String.Empty
 
@@ -541,100 +541,100 @@ Module modDevice_EPLS_LIO_TX
             ' text 16. A line holds at most 12 bytes; longer text keeps writing into the bytes
             ' that follow and overwrites them. Lines are filled in order 1 to 4, so a later line
             ' overwrites whatever spilled into its own area.
-            nText = 3
-            nColor = 15
+            nColorPos = 3
+            nTextPos = 15
             ' A character for which gf_Str_ChkToUnicode is False takes one color byte and one text
             ' byte. Any other character takes two of each, and its second color byte is 0.
             ' Example: "AB" fills color 4-5 and text 16-17, and one two-byte character also fills
             ' color 4-5 (nColor1, 0) and text 16-17.
             For nOrder = 1 To asText1.Length
                 If gf_Str_ChkToUnicode(Mid(asText1, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor1
-                    nColor = nColor + 1
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor1
+                    nTextPos = nTextPos + 1
                     ' Asc gives the character's code, which must fit in 0-255 to be stored as a
                     ' byte, or the assignment throws.
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText1, nOrder, 1))
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText1, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText1, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor1
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor1
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
                     ' "&H" plus two hex digits converts to a Byte as a hexadecimal literal. The
                     ' first two digits go to the lower index: for "1234" the bytes are &H12, then
                     ' &H34.
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
             Next
 
-            nText = 27
-            nColor = 39
+            nColorPos = 27
+            nTextPos = 39
             For nOrder = 1 To asText2.Length
                 If gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor2
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText2, nOrder, 1))
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor2
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText2, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText2, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor2
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor2
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
             Next
 
-            nText = 51
-            nColor = 63
+            nColorPos = 51
+            nTextPos = 63
             ' A text of Nothing throws on .Length, so the call returns False. An empty text leaves
             ' its line as spaces with color slots at 0.
             For nOrder = 1 To asText3.Length
                 If gf_Str_ChkToUnicode(Mid(asText3, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor3
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText3, nOrder, 1))
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor3
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText3, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText3, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor3
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor3
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
             Next
 
-            nText = 75
-            nColor = 87
+            nColorPos = 75
+            nTextPos = 87
             ' The last line stops at its 12 text bytes (up to index 99), before the frame end.
             For nOrder = 1 To asText4.Length
-                If nColor + IIf(gf_Str_ChkToUnicode(Mid(asText4, nOrder, 1)), 2, 1) > 99 Then Exit For
+                If nTextPos + IIf(gf_Str_ChkToUnicode(Mid(asText4, nOrder, 1)), 2, 1) > 99 Then Exit For
                 If gf_Str_ChkToUnicode(Mid(asText4, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor4
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText4, nOrder, 1))
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor4
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText4, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText4, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor4
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor4
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
 
             Next
@@ -674,8 +674,8 @@ Module modDevice_EPLS_LIO_TX
 
             Dim nColor1 As Integer = asColor1
             Dim nColor2 As Integer = asColor2
-            Dim nColor As Integer = 0
-            Dim nText As Integer = 0
+            Dim nTextPos As Integer = 0
+            Dim nColorPos As Integer = 0
             Dim nOrder As Integer = 0
             Dim sHexData As String = String.Empty
 
@@ -738,47 +738,47 @@ Module modDevice_EPLS_LIO_TX
             bytPacketData(52) = &HFF
             bytPacketData(53) = &H3  'ETX
 
-            nText = 3
-            nColor = 15
+            nColorPos = 3
+            nTextPos = 15
             For nOrder = 1 To asText1.Length
                 If gf_Str_ChkToUnicode(Mid(asText1, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor1
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText1, nOrder, 1))
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor1
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText1, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText1, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor1
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor1
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
             Next
 
-            nText = 27
-            nColor = 39
+            nColorPos = 27
+            nTextPos = 39
             ' The last line stops at its 12 text bytes (up to index 51), before the frame end.
             For nOrder = 1 To asText2.Length
-                If nColor + IIf(gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)), 2, 1) > 51 Then Exit For
+                If nTextPos + IIf(gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)), 2, 1) > 51 Then Exit For
                 If gf_Str_ChkToUnicode(Mid(asText2, nOrder, 1)) = False Then
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor2
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = 0 + Asc(Mid(asText2, nOrder, 1))
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor2
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = 0 + Asc(Mid(asText2, nOrder, 1))
                 Else
                     sHexData = gf_Str_StrToHex(Mid(asText2, nOrder, 1))
-                    nText = nText + 1
-                    bytPacketData(nText) = nColor2
-                    nText = nText + 1
-                    bytPacketData(nText) = &H0
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 1, 2)
-                    nColor = nColor + 1
-                    bytPacketData(nColor) = "&H" & Mid(sHexData, 3, 2)
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = nColor2
+                    nColorPos = nColorPos + 1
+                    bytPacketData(nColorPos) = &H0
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 1, 2)
+                    nTextPos = nTextPos + 1
+                    bytPacketData(nTextPos) = "&H" & Mid(sHexData, 3, 2)
                 End If
             Next
 

@@ -47,44 +47,42 @@ Module modDevice_EPLS_LPR_RX
         On Error GoTo ErrHandle
 
         Dim saTmpDat() As String
-        Dim sTmpDat As String
         Dim sTime As String
 
         saTmpDat = Split(asData, Space(1))
 
-        sTmpDat = String.Empty
+        sTime = String.Empty
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(3)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(4)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(5)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(6)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(3)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(4)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(5)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(6)))
 
-        sTmpDat = sTmpDat & "-"
+        sTime = sTime & "-"
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(7)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(8)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(7)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(8)))
 
-        sTmpDat = sTmpDat & "-"
+        sTime = sTime & "-"
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(9)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(10)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(9)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(10)))
 
-        sTmpDat = sTmpDat & Space(1)
+        sTime = sTime & Space(1)
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(11)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(12)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(11)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(12)))
 
-        sTmpDat = sTmpDat & ":"
+        sTime = sTime & ":"
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(13)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(14)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(13)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(14)))
 
-        sTmpDat = sTmpDat & ":"
+        sTime = sTime & ":"
 
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(15)))
-        sTmpDat = sTmpDat & Chr("&H" & UCase(saTmpDat(16)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(15)))
+        sTime = sTime & Chr("&H" & UCase(saTmpDat(16)))
 
-        sTime = sTmpDat
 
         If gf_App_SystemTime(sTime) Then
             Call gf_Log_Keep(SectionName, "시스템 시간 설정 수신에 성공하였습니다.(시간: " & sTime & ")")
@@ -183,11 +181,9 @@ ErrHandle:
 
         Dim saTmpDat() As String
         Dim sTmpDat As String
-        Dim sGateMode As String
 
         saTmpDat = Split(asData, Space(1))
         sTmpDat = saTmpDat(3)
-        sGateMode = sTmpDat
 
         Select Case sTmpDat
             Case "30"   ' 작동정지
@@ -228,13 +224,11 @@ ErrHandle:
         On Error GoTo ErrHandle
 
         Dim saTmpDat() As String
-        Dim lTmpDat As Integer
         Dim lTmpData_1 As Integer
         Dim lTmpData_2 As Integer
 
         saTmpDat = Split(asData, Space(1))
 
-        lTmpDat = 0
         lTmpData_1 = 0
         lTmpData_2 = 0
 
@@ -340,44 +334,38 @@ ErrHandle:
         On Error GoTo ErrHandle
 
         Dim saTmpDat() As String
-        Dim lTmpDat As Integer
-        Dim lTmpTime As Integer
+        Dim lShowType As Integer
+        Dim lShowTime As Integer
         Dim sTmpData As String
-        Dim sTmpData_1 As String
-        Dim sTmpData_2 As String
-        Dim sTmpData_3 As String
-        Dim sStrData As String
-        Dim sStrData_1 As String
-        Dim sStrData_2 As String
+        Dim sColor1 As String
+        Dim sColor2 As String
+        Dim sText1 As String
+        Dim sText2 As String
         Dim nStrData As Integer
         Dim nStrData_1 As Integer
-        Dim nStrData_2 As Integer
         Dim bCheck As Boolean
         Dim bCheck_1 As Boolean
-        Dim bCheck_2 As Boolean
-        Dim bCheck_3 As Boolean
 
         saTmpDat = Split(asData, Space(1))
 
-        lTmpDat = 1
-        lTmpTime = 0
+        lShowType = 1
+        lShowTime = 0
 
-        sStrData = String.Empty
-        sStrData_1 = String.Empty
-        sStrData_2 = String.Empty
+        sText1 = String.Empty
+        sText2 = String.Empty
         bCheck = False
         bCheck_1 = False
 
-        sTmpData_2 = String.Empty
-        sTmpData_3 = String.Empty
+        sColor1 = String.Empty
+        sColor2 = String.Empty
 
         Select Case saTmpDat(3)
             Case "31"   ' UP
-                sTmpData_2 = "01"
+                sColor1 = "01"
             Case "32"   ' DW
-                sTmpData_2 = "02"
+                sColor1 = "02"
             Case "33"   ' LEFT
-                sTmpData_2 = "03"
+                sColor1 = "03"
         End Select
 
         For nStrData = 4 To 15
@@ -385,20 +373,20 @@ ErrHandle:
             bCheck = gf_Str_ChkToHexUni(saTmpDat(nStrData))
 
             If Not bCheck Then
-                sStrData = sStrData & Chr("&H" & UCase(saTmpDat(nStrData)))
+                sText1 = sText1 & Chr("&H" & UCase(saTmpDat(nStrData)))
             ElseIf bCheck = True Then
-                sStrData = sStrData & Chr("&H" & saTmpDat(nStrData) & saTmpDat(nStrData + 1))
+                sText1 = sText1 & Chr("&H" & saTmpDat(nStrData) & saTmpDat(nStrData + 1))
                 nStrData = nStrData + 1
             End If
         Next
 
         Select Case saTmpDat(16)
             Case "31"   ' UP
-                sTmpData_3 = "01"
+                sColor2 = "01"
             Case "32"   ' DW
-                sTmpData_3 = "02"
+                sColor2 = "02"
             Case "33"   ' LEFT
-                sTmpData_3 = "03"
+                sColor2 = "03"
         End Select
 
         For nStrData_1 = 17 To 28
@@ -406,9 +394,9 @@ ErrHandle:
             bCheck_1 = gf_Str_ChkToHexUni(saTmpDat(nStrData_1))
 
             If Not bCheck_1 Then
-                sStrData_1 = sStrData_1 & Chr("&H" & UCase(saTmpDat(nStrData_1)))
+                sText2 = sText2 & Chr("&H" & UCase(saTmpDat(nStrData_1)))
             ElseIf bCheck_1 = True Then
-                sStrData_1 = sStrData_1 & Chr("&H" & saTmpDat(nStrData_1) & saTmpDat(nStrData_1 + 1))
+                sText2 = sText2 & Chr("&H" & saTmpDat(nStrData_1) & saTmpDat(nStrData_1 + 1))
                 nStrData_1 = nStrData_1 + 1
             End If
         Next
@@ -417,62 +405,62 @@ ErrHandle:
 
         Select Case sTmpData
             Case "30"   ' 미사용
-                lTmpTime = gnLEDShowTime
+                lShowTime = gnLEDShowTime
             Case "31"   ' 30초
-                lTmpTime = 30
+                lShowTime = 30
             Case "32"   ' 60초
-                lTmpTime = 60
+                lShowTime = 60
             Case "33"   ' 90초
-                lTmpTime = 90
+                lShowTime = 90
             Case "34"   ' 120초
-                lTmpTime = 120
+                lShowTime = 120
             Case "35"   ' 150초
-                lTmpTime = 150
+                lShowTime = 150
             Case "36"   ' 180초
-                lTmpTime = 180
+                lShowTime = 180
             Case "37"   ' 210초
-                lTmpTime = 210
+                lShowTime = 210
             Case "38"   ' 240초
-                lTmpTime = 240
+                lShowTime = 240
             Case "39"   ' 270초
-                lTmpTime = 270
+                lShowTime = 270
             Case "3A"   ' 300초
-                lTmpTime = 300
+                lShowTime = 300
             Case "3B"   ' 330초
-                lTmpTime = 330
+                lShowTime = 330
             Case "3C"   ' 360초
-                lTmpTime = 360
+                lShowTime = 360
             Case "3D"   ' 390초
-                lTmpTime = 390
+                lShowTime = 390
             Case "3E"   ' 420초
-                lTmpTime = 420
+                lShowTime = 420
             Case "3F"   ' 450초
-                lTmpTime = 450
+                lShowTime = 450
             Case "40"   ' 480초
-                lTmpTime = 480
+                lShowTime = 480
             Case "41"   ' 510초
-                lTmpTime = 510
+                lShowTime = 510
             Case "42"   ' 540초
-                lTmpTime = 540
+                lShowTime = 540
             Case "43"   ' 570초
-                lTmpTime = 570
+                lShowTime = 570
             Case "44"   ' 600초
-                lTmpTime = 600
+                lShowTime = 600
         End Select
 
-        sStrData = gf_Str_StrToLen("L", sStrData, 12)
-        sStrData_1 = gf_Str_StrToLen("L", sStrData_1, 12)
+        sText1 = gf_Str_StrToLen("L", sText1, 12)
+        sText2 = gf_Str_StrToLen("L", sText2, 12)
 
-        Call gf_Log_Keep(SectionName, "전광판 화면 출력 1라인 : " & sStrData)
-        Call gf_Log_Keep(SectionName, "전광판 화면 출력 2라인 : " & sStrData_1)
+        Call gf_Log_Keep(SectionName, "전광판 화면 출력 1라인 : " & sText1)
+        Call gf_Log_Keep(SectionName, "전광판 화면 출력 2라인 : " & sText2)
 
         With frmApp_Main.DisplayTimer
             .Stop()
-            .Interval = IIf(lTmpTime > 0, lTmpTime * 1000, 8000)
+            .Interval = IIf(lShowTime > 0, lShowTime * 1000, 8000)
             .Start()
         End With
 
-        If gf_EPLSLED_TX_Show(2, lTmpDat, sTmpData_2, sStrData, sTmpData_3, sStrData_1) Then
+        If gf_EPLSLED_TX_Show(2, lShowType, sColor1, sText1, sColor2, sText2) Then
             Call gf_Log_Keep(SectionName, "전광판 화면 출력 수신에 성공하였습니다.")
 
             Call gf_EPLSLPR_TX_LEDShow(Index, 0)

@@ -467,70 +467,68 @@ Module modSetting_Display
             ' A result that CInt cannot convert throws, and nothing is sent to the sign.
             lnShowType = CInt(gf_Str_StrToCode(gsLEDShowType))
 
-            Dim lnShowTime As Integer : lnShowTime = gnLEDShowTime
-
             ' type 이용 안할 경우 rgb, str, time 지정
-            Dim lsRgbNet As String = String.Empty
-            Dim lsRgbSab As String = String.Empty
-            Dim lsRgbFa1 As String = String.Empty
-            Dim lsRgbFa2 As String = String.Empty
+            Dim lsColor1 As String = String.Empty
+            Dim lsColor2 As String = String.Empty
+            Dim lsColor3 As String = String.Empty
+            Dim lsColor4 As String = String.Empty
 
-            Dim lsStrNet As String = String.Empty
-            Dim lsStrSab As String = String.Empty
-            Dim lsStrFa1 As String = String.Empty
-            Dim lsStrFa2 As String = String.Empty
+            Dim lsText1 As String = String.Empty
+            Dim lsText2 As String = String.Empty
+            Dim lsText3 As String = String.Empty
+            Dim lsText4 As String = String.Empty
 
             ' gate mode 에 따라
             Select Case gsGateModeCode
                 Case "00" ' 입구
-                    lsStrNet = gsLEDA1Str
-                    lsStrSab = gsLEDA2Str
-                    lsStrFa1 = gsLEDA3Str
-                    lsStrFa2 = gsLEDA4Str
-                    lsRgbNet = gf_Str_StrToCode(gsLEDA1Rgb)
-                    lsRgbSab = gf_Str_StrToCode(gsLEDA2Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDA3Rgb)
-                    lsRgbFa2 = gf_Str_StrToCode(gsLEDA4Rgb)
+                    lsText1 = gsLEDA1Str
+                    lsText2 = gsLEDA2Str
+                    lsText3 = gsLEDA3Str
+                    lsText4 = gsLEDA4Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDA1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDA2Rgb)
+                    lsColor3 = gf_Str_StrToCode(gsLEDA3Rgb)
+                    lsColor4 = gf_Str_StrToCode(gsLEDA4Rgb)
 
                 Case "01" ' 출구
-                    lsStrNet = gsLEDN1Str
-                    lsStrSab = gsLEDN2Str
-                    lsStrFa1 = gsLEDN3Str
-                    lsStrFa2 = gsLEDN4Str
-                    lsRgbNet = gf_Str_StrToCode(gsLEDN1Rgb)
-                    lsRgbSab = gf_Str_StrToCode(gsLEDN2Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDN3Rgb)
-                    lsRgbFa2 = gf_Str_StrToCode(gsLEDN4Rgb)
+                    lsText1 = gsLEDN1Str
+                    lsText2 = gsLEDN2Str
+                    lsText3 = gsLEDN3Str
+                    lsText4 = gsLEDN4Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDN1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDN2Rgb)
+                    lsColor3 = gf_Str_StrToCode(gsLEDN3Rgb)
+                    lsColor4 = gf_Str_StrToCode(gsLEDN4Rgb)
                 Case "02" ' 양방향
-                    lsStrNet = gsLEDA1Str
-                    lsStrSab = gsLEDA2Str
-                    lsStrFa1 = gsLEDA3Str
-                    lsStrFa2 = gsLEDA4Str
-                    lsRgbNet = gf_Str_StrToCode(gsLEDA1Rgb)
-                    lsRgbSab = gf_Str_StrToCode(gsLEDA2Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDA3Rgb)
-                    lsRgbFa2 = gf_Str_StrToCode(gsLEDA4Rgb)
+                    lsText1 = gsLEDA1Str
+                    lsText2 = gsLEDA2Str
+                    lsText3 = gsLEDA3Str
+                    lsText4 = gsLEDA4Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDA1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDA2Rgb)
+                    lsColor3 = gf_Str_StrToCode(gsLEDA3Rgb)
+                    lsColor4 = gf_Str_StrToCode(gsLEDA4Rgb)
                 Case Else
-                    lsStrNet = gsLEDN1Str
-                    lsStrSab = gsLEDN2Str
-                    lsStrFa1 = gsLEDN3Str
-                    lsStrFa2 = gsLEDN4Str
-                    lsRgbNet = gf_Str_StrToCode(gsLEDN1Rgb)
-                    lsRgbSab = gf_Str_StrToCode(gsLEDN2Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDN3Rgb)
-                    lsRgbFa2 = gf_Str_StrToCode(gsLEDN4Rgb)
+                    lsText1 = gsLEDN1Str
+                    lsText2 = gsLEDN2Str
+                    lsText3 = gsLEDN3Str
+                    lsText4 = gsLEDN4Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDN1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDN2Rgb)
+                    lsColor3 = gf_Str_StrToCode(gsLEDN3Rgb)
+                    lsColor4 = gf_Str_StrToCode(gsLEDN4Rgb)
             End Select
 
             ' 문자열 변환
-            If lsStrNet = "[현재시간]" Then
-                lsStrNet = ("시간" & Format(Now, "HH:mm:ss"))
+            If lsText1 = "[현재시간]" Then
+                lsText1 = ("시간" & Format(Now, "HH:mm:ss"))
             End If
-            If lsStrSab = "[현재시간]" Then
-                lsStrSab = ("시간" & Format(Now, "HH:mm:ss"))
+            If lsText2 = "[현재시간]" Then
+                lsText2 = ("시간" & Format(Now, "HH:mm:ss"))
             End If
 
             ' 실제 전광판 작동
-            gf_EPLSLED_TX_Keep(2, lnShowType, lsRgbNet, lsStrNet, lsRgbSab, lsStrSab, lsRgbFa1, lsStrFa1, lsRgbFa2, lsStrFa2)
+            gf_EPLSLED_TX_Keep(2, lnShowType, lsColor1, lsText1, lsColor2, lsText2, lsColor3, lsText3, lsColor4, lsText4)
 
             Return True
 
@@ -548,31 +546,31 @@ Module modSetting_Display
 		
 		Try
 			
-            Dim lnOccaSeq As Integer : lnOccaSeq = 0
-			Dim lnSetupSeq As Integer : lnSetupSeq = 0
+            Dim lnShowType As Integer : lnShowType = 0
+			Dim lnShowTime As Integer : lnShowTime = 0
 
             ' 표시시간
-            lnOccaSeq = 1
-            lnSetupSeq = gnLEDShowTime
+            lnShowType = 1
+            lnShowTime = gnLEDShowTime
 			
-            Dim lsRgbSab As String = String.Empty
-            Dim lsRgbFa1 As String = String.Empty
+            Dim lsColor1 As String = String.Empty
+            Dim lsColor2 As String = String.Empty
 
-			Dim lsStrSab As String = String.Empty
-            Dim lsStrFa1 As String = String.Empty
+			Dim lsText1 As String = String.Empty
+            Dim lsText2 As String = String.Empty
 
             ' 출입문방향별로 출력
             Select Case asMode
                 Case "UP"
-                    lsStrSab = gsLEDU1Str
-                    lsStrFa1 = gsLEDU2Str
-                    lsRgbSab = gf_Str_StrToCode(gsLEDU1Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDU2Rgb)
+                    lsText1 = gsLEDU1Str
+                    lsText2 = gsLEDU2Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDU1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDU2Rgb)
                 Case "DW"
-                    lsStrSab = gsLEDD1Str
-                    lsStrFa1 = gsLEDD2Str
-                    lsRgbSab = gf_Str_StrToCode(gsLEDD1Rgb)
-                    lsRgbFa1 = gf_Str_StrToCode(gsLEDD2Rgb)
+                    lsText1 = gsLEDD1Str
+                    lsText2 = gsLEDD2Str
+                    lsColor1 = gf_Str_StrToCode(gsLEDD1Rgb)
+                    lsColor2 = gf_Str_StrToCode(gsLEDD2Rgb)
                 ' Any mode other than exactly "UP" or "DW" returns before anything is sent and
                 ' before the timer is touched.
                 Case Else
@@ -580,15 +578,15 @@ Module modSetting_Display
             End Select
 			
             ' 문자열 변환
-            If lsStrSab = "[현재시간]" Then
-                lsStrSab = ("시간" & Format(Now, "HH:mm:ss"))
+            If lsText1 = "[현재시간]" Then
+                lsText1 = ("시간" & Format(Now, "HH:mm:ss"))
             End If
-            If lsStrFa1 = "[현재시간]" Then
-                lsStrFa1 = ("시간" & Format(Now, "HH:mm:ss"))
+            If lsText2 = "[현재시간]" Then
+                lsText2 = ("시간" & Format(Now, "HH:mm:ss"))
             End If
 
             ' 실제 전광판 작동
-            gf_EPLSLED_TX_Show(2, lnOccaSeq, lsRgbSab, lsStrSab, lsRgbFa1, lsStrFa1)
+            gf_EPLSLED_TX_Show(2, lnShowType, lsColor1, lsText1, lsColor2, lsText2)
 
             ' 정지시간 이후 대기모드로
             With My.Forms.frmApp_Main.DisplayTimer
@@ -599,7 +597,7 @@ Module modSetting_Display
                 ' gives 5000. A value of 0 or less falls back to 8000. The combo offers 1 to 100,
                 ' so the largest listed value is 100000. A value above 2147483 overflows Integer
                 ' and throws after the message has already been sent.
-                .Interval = IIf(lnSetupSeq > 0, lnSetupSeq * 1000, 8000)
+                .Interval = IIf(lnShowTime > 0, lnShowTime * 1000, 8000)
                 .Start()
             End With
 
