@@ -350,7 +350,7 @@ Public Class clsComPort
                 Select Case lnPortIndex
                     ' Port 1 frames open with the single byte 02 and close with 03. Any other
                     ' index only accumulates bytes and never shows anything.
-                    Case 1
+                    Case XCons.enmSerialList_ComPort.IOB
                         Select Case Trim(lsTmpData)
                             '#02 문자를 수신하면 다음 데이터를 수신하러 가고, #03 문자를 수신하면 lsComData 변수에 
                             '문자열 정보를 담아준 후 메세지 박스에 수신한 데이터를 표출
@@ -374,7 +374,7 @@ Public Class clsComPort
 
                     ' Port 2 frames open with 10 02 and close with 10 03. Right(lsRXData, 6) is
                     ' the last two bytes, e.g. "10 02 ", which Trim turns into "10 02".
-                    Case 2
+                    Case XCons.enmSerialList_ComPort.LED
                         Select Case Trim(Right(lsRXData, 6))
                             '10 02 문자를 수신하면 다음 데이터를 수신하러 가고, 10 03 문자를 수신하면 lsComData 변수에 
                             '문자열 정보를 담아준 후 메세지 박스에 수신한 데이터를 표출

@@ -52,12 +52,12 @@ Public Class frmApp_Main
 
             Call gf_Engine_Create()
 
-            Call gf_ComPort_Create(1)
-            Call gf_ComPort_Create(2)
+            Call gf_ComPort_Create(XCons.enmSerialList_ComPort.IOB)
+            Call gf_ComPort_Create(XCons.enmSerialList_ComPort.LED)
 
-            Call gf_LanPort_Create(1)
-            Call gf_LanPort_Create(2)
-            Call gf_LanPort_Create(3)
+            Call gf_LanPort_Create(XCons.enmSerialList_LanPort.Host1)
+            Call gf_LanPort_Create(XCons.enmSerialList_LanPort.Host2)
+            Call gf_LanPort_Create(XCons.enmSerialList_LanPort.IOB)
 
             Call Form_Title()
 
@@ -130,12 +130,12 @@ Public Class frmApp_Main
 
             Call gf_Engine_Dispose()
 
-            Call gf_ComPort_Dispose(1)
-            Call gf_ComPort_Dispose(2)
+            Call gf_ComPort_Dispose(XCons.enmSerialList_ComPort.IOB)
+            Call gf_ComPort_Dispose(XCons.enmSerialList_ComPort.LED)
 
-            Call gf_LanPort_Dispose(1)
-            Call gf_LanPort_Dispose(2)
-            Call gf_LanPort_Dispose(3)
+            Call gf_LanPort_Dispose(XCons.enmSerialList_LanPort.Host1)
+            Call gf_LanPort_Dispose(XCons.enmSerialList_LanPort.Host2)
+            Call gf_LanPort_Dispose(XCons.enmSerialList_LanPort.IOB)
 
             FormTimer.Dispose()
             CheckTimer.Dispose()
@@ -237,20 +237,20 @@ Public Class frmApp_Main
 
             Call CameraPort.CameraTriggerStart()
 
-            Call ComPort(1).PortOpen()
-            Call ComPort(2).PortOpen()
+            Call ComPort(XCons.enmSerialList_ComPort.IOB).PortOpen()
+            Call ComPort(XCons.enmSerialList_ComPort.LED).PortOpen()
 
-            Call LanPort(1).PortOpen()
-            Call LanPort(2).PortOpen()
-            Call LanPort(3).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.Host1).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.Host2).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.IOB).PortOpen()
 
             ' COM port 1 is the I/O board and COM port 2 the LED sign. The status polls, the alive
             ' icons and the receive handlers all rely on these numbers.
-            Call gf_EPLSCIO_TX_Status(1)
+            Call gf_EPLSCIO_TX_Status(XCons.enmSerialList_ComPort.IOB)
 
-            Call gf_EPLSLED_TX_Status(2)
-            Call gf_EPLSLED_TX_PowerOn(2)
-            Call gf_EPLSLED_TX_Setting(2)
+            Call gf_EPLSLED_TX_Status(XCons.enmSerialList_ComPort.LED)
+            Call gf_EPLSLED_TX_PowerOn(XCons.enmSerialList_ComPort.LED)
+            Call gf_EPLSLED_TX_Setting(XCons.enmSerialList_ComPort.LED)
 
             Call gf_Display_Keep()
 
@@ -293,14 +293,14 @@ Public Class frmApp_Main
             Call CameraPort.CameraTriggerStop()
             Call CameraPort.CameraClose()
 
-            Call gf_EPLSLED_TX_PowerOff(2)
+            Call gf_EPLSLED_TX_PowerOff(XCons.enmSerialList_ComPort.LED)
 
-            Call ComPort(1).PortClose()
-            Call ComPort(2).PortClose()
+            Call ComPort(XCons.enmSerialList_ComPort.IOB).PortClose()
+            Call ComPort(XCons.enmSerialList_ComPort.LED).PortClose()
 
-            Call LanPort(1).PortClose()
-            Call LanPort(2).PortClose()
-            Call LanPort(3).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.Host1).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.Host2).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.IOB).PortClose()
 
             CheckTimer.Stop()
             AliveTimer.Stop()
@@ -335,19 +335,19 @@ Public Class frmApp_Main
             Call gf_Database_Close()
             Call gf_Database_Open()
 
-            Call ComPort(1).PortClose()
-            Call ComPort(2).PortClose()
+            Call ComPort(XCons.enmSerialList_ComPort.IOB).PortClose()
+            Call ComPort(XCons.enmSerialList_ComPort.LED).PortClose()
 
-            Call ComPort(1).PortOpen()
-            Call ComPort(2).PortOpen()
+            Call ComPort(XCons.enmSerialList_ComPort.IOB).PortOpen()
+            Call ComPort(XCons.enmSerialList_ComPort.LED).PortOpen()
 
-            Call LanPort(1).PortClose()
-            Call LanPort(2).PortClose()
-            Call LanPort(3).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.Host1).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.Host2).PortClose()
+            Call LanPort(XCons.enmSerialList_LanPort.IOB).PortClose()
 
-            Call LanPort(1).PortOpen()
-            Call LanPort(2).PortOpen()
-            Call LanPort(3).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.Host1).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.Host2).PortOpen()
+            Call LanPort(XCons.enmSerialList_LanPort.IOB).PortOpen()
 
             Call gf_Display_Keep()
 
@@ -418,8 +418,8 @@ Public Class frmApp_Main
             Try
                 Call gf_Log_keep(SectionName, "폼체크 타이머 실행하였습니다.")
 
-                Call gf_EPLSCIO_TX_Status(1)
-                Call gf_EPLSLED_TX_Status(2)
+                Call gf_EPLSCIO_TX_Status(XCons.enmSerialList_ComPort.IOB)
+                Call gf_EPLSLED_TX_Status(XCons.enmSerialList_ComPort.LED)
 
                 ' Restarting here gives the devices a full 3 s after these status requests before
                 ' Alive_Timer updates the status icons.
@@ -457,18 +457,18 @@ Public Class frmApp_Main
                     If CheckTimer.Enabled Then Call gf_Database_Open()
                 End If
 
-                Call gf_ComPort_SetAlive(1, picIOB)
-                Call gf_ComPort_SetAlive(2, picLED)
+                Call gf_ComPort_SetAlive(XCons.enmSerialList_ComPort.IOB, picIOB)
+                Call gf_ComPort_SetAlive(XCons.enmSerialList_ComPort.LED, picLED)
 
                 ' When LAN port 3 exists, it updates the same I/O and LED icons after the COM
                 ' checks.
-                If gf_LanPort_NullCheck(3) = True Then
-                    Call gf_LanPort_SetAlive(3, picIOB, True)
-                    Call gf_LanPort_SetAlive(3, picLED, True)
+                If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.IOB) = True Then
+                    Call gf_LanPort_SetAlive(XCons.enmSerialList_LanPort.IOB, picIOB, True)
+                    Call gf_LanPort_SetAlive(XCons.enmSerialList_LanPort.IOB, picLED, True)
                 End If
 
-                Call gf_LanPort_SetAlive(1, picHost1, False)
-                Call gf_LanPort_SetAlive(2, picHost2, False)
+                Call gf_LanPort_SetAlive(XCons.enmSerialList_LanPort.Host1, picHost1, False)
+                Call gf_LanPort_SetAlive(XCons.enmSerialList_LanPort.Host2, picHost2, False)
 
                 If CameraPort.CameraStatus() = True Then
                     picCAM.Image = picIco4.Image
@@ -588,7 +588,7 @@ Public Class frmApp_Main
 
                 ' Each tick requests a full capture, as cmdLoop does, one second apart.
                 CameraPort.Grab = "SAVE"
-                Call gf_EPLSCIO_TX_Loop(1, 1, 0)
+                Call gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
 
                 Call gf_Log_keep(SectionName, "에이징 타이머 성공하였습니다.")
             Catch ex As Exception
@@ -611,7 +611,7 @@ Public Class frmApp_Main
             ' Grab is set before the loop trigger because txtCamera_TextChanged branches on these
             ' same words.
             CameraPort.Grab = "LUMA"
-            Call gf_EPLSCIO_TX_Loop(1, 1, 0)
+            Call gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
 
             Call gf_Log_keep(SectionName, "자동 밝기 타이머 성공하였습니다.")
         Catch ex As Exception
@@ -775,7 +775,7 @@ Public Class frmApp_Main
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdGateUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGateUp.Click
-        Call gf_EPLSCIO_TX_GateUp(1, 2)
+        Call gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 2)
         ' The 300 ms sleep blocks the UI thread between the barrier command and the sign message.
         Call System.Threading.Thread.Sleep(300)
         Call gf_Display_Show("UP")
@@ -788,7 +788,7 @@ Public Class frmApp_Main
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdGateDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGateDown.Click
-        Call gf_EPLSCIO_TX_GateDown(1, 2)
+        Call gf_EPLSCIO_TX_GateDown(XCons.enmSerialList_ComPort.IOB, 2)
         Call System.Threading.Thread.Sleep(300)
         Call gf_Display_Show("DW")
     End Sub
@@ -801,7 +801,7 @@ Public Class frmApp_Main
     ''' <remarks></remarks>
     Private Sub cmdLoop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoop.Click
         CameraPort.Grab = "SAVE"
-        Call gf_EPLSCIO_TX_Loop(1, 1, 0)
+        Call gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
     End Sub
 
     ''' <summary>
@@ -815,7 +815,7 @@ Public Class frmApp_Main
             Call gf_Log_keep(SectionName, "자동 조도 타이머 실행하였습니다.")
 
             CameraPort.Grab = "LUMA"
-            Call gf_EPLSCIO_TX_Loop(1, 1, 0)
+            Call gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
 
             Call gf_Log_keep(SectionName, "자동 조도 타이머 성공하였습니다.")
         Catch ex As Exception
@@ -1102,7 +1102,7 @@ Public Class frmApp_Main
             ' trigger.
             If lbReturn = True Then
                 CameraPort.Grab = "STOP"
-                Call gf_EPLSCIO_TX_Loop(1, 1, 0)
+                Call gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
             End If
 
             labLuma.Text = "명암 : " & CameraPort.Luma.ToString
@@ -1351,15 +1351,15 @@ Public Class frmApp_Main
                 End If
 
                 ' 입출입-LPR
-                If gf_LanPort_Check(1) = True Then
-                    Call gf_EPLSLPR_TX_Data(1, gsPlateID, CInt(gsGateCode).ToString(), lsDvrTime, gsPlateFileName)
+                If gf_LanPort_Check(XCons.enmSerialList_LanPort.Host1) = True Then
+                    Call gf_EPLSLPR_TX_Data(XCons.enmSerialList_LanPort.Host1, gsPlateID, CInt(gsGateCode).ToString(), lsDvrTime, gsPlateFileName)
                 End If
                 ' This sleep blocks the UI thread for 300 ms between the two host sends. It runs
                 ' even when host 1 was skipped.
                 Call System.Threading.Thread.Sleep(300)
 
-                If gf_LanPort_Check(2) = True Then
-                    Call gf_EPLSLPR_TX_Data(2, gsPlateID, CInt(gsGateCode).ToString(), lsDvrTime, gsPlateFileName)
+                If gf_LanPort_Check(XCons.enmSerialList_LanPort.Host2) = True Then
+                    Call gf_EPLSLPR_TX_Data(XCons.enmSerialList_LanPort.Host2, gsPlateID, CInt(gsGateCode).ToString(), lsDvrTime, gsPlateFileName)
                 End If
             End If
             Return True
@@ -1496,7 +1496,7 @@ Public Class frmApp_Main
 
             ' The return value is the result of the gate command, so False covers both "not
             ' allowed" and "command failed".
-            If lbPassFlag = True Then lbReturn = gf_EPLSCIO_TX_GateUp(1, 2)
+            If lbPassFlag = True Then lbReturn = gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 2)
 
             Return lbReturn
 
@@ -1589,7 +1589,7 @@ GateMoveSkip:
                     End If
             End Select
 
-            lbReturn = gf_EPLSLED_TX_Show(2, lnDisplayOpenCode, lsColor01, lsText01, lsColor02, lsText02)
+            lbReturn = gf_EPLSLED_TX_Show(XCons.enmSerialList_ComPort.LED, lnDisplayOpenCode, lsColor01, lsText01, lsColor02, lsText02)
 
             ' Restarting makes the message last the full show time from the latest pass. For
             ' example, gnLEDShowTime 5 gives 5000 ms; 0 or less falls back to 8000 ms.

@@ -16,14 +16,14 @@ Partial Public Class frmSystem_Settings
             ' COM and LAN are checked separately. If both are configured, the board is reopened on
             ' both links and two result messages appear. An exception on the COM side skips the
             ' LAN side.
-            If gf_ComPort_NullCheck(1) = True Then
+            If gf_ComPort_NullCheck(XCons.enmSerialList_ComPort.IOB) = True Then
                 ' Closing first makes Open work as a reconnect when the port is already open.
-                ComPort(1).PortClose()
+                ComPort(XCons.enmSerialList_ComPort.IOB).PortClose()
                 Dim returnValue As Boolean
-                returnValue = ComPort(1).PortOpen()
+                returnValue = ComPort(XCons.enmSerialList_ComPort.IOB).PortOpen()
                 ' Button state is refreshed before the message, whether the open succeeded or
                 ' failed.
-                gf_ComPort_SetButton(1, cmdIOBOpen, cmdIOBClose)
+                gf_ComPort_SetButton(XCons.enmSerialList_ComPort.IOB, cmdIOBOpen, cmdIOBClose)
                 If returnValue Then
                     MessageBox.Show("입출력 COM포트 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -31,11 +31,11 @@ Partial Public Class frmSystem_Settings
                 End If
             End If
 
-            If gf_LanPort_NullCheck(3) = True Then
-                LanPort(3).PortClose()
+            If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.IOB) = True Then
+                LanPort(XCons.enmSerialList_LanPort.IOB).PortClose()
                 Dim returnValue As Boolean
-                returnValue = LanPort(3).PortDirectOpen()
-                gf_LanPort_SetButton(3, cmdIOBOpen, cmdIOBClose)
+                returnValue = LanPort(XCons.enmSerialList_LanPort.IOB).PortDirectOpen()
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.IOB, cmdIOBOpen, cmdIOBClose)
                 If returnValue Then
                     MessageBox.Show("입출력 LAN포트 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -52,10 +52,10 @@ Partial Public Class frmSystem_Settings
         Try
             ' Close also tries both links separately, and does not stop at the first one that
             ' succeeds.
-            If gf_ComPort_Check(1) = True Then
+            If gf_ComPort_Check(XCons.enmSerialList_ComPort.IOB) = True Then
                 Dim returnValue As Boolean
-                returnValue = ComPort(1).PortClose()
-                gf_ComPort_SetButton(1, cmdIOBOpen, cmdIOBClose)
+                returnValue = ComPort(XCons.enmSerialList_ComPort.IOB).PortClose()
+                gf_ComPort_SetButton(XCons.enmSerialList_ComPort.IOB, cmdIOBOpen, cmdIOBClose)
                 If returnValue Then
                     MessageBox.Show("입출력 COM포트 끊기에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -63,10 +63,10 @@ Partial Public Class frmSystem_Settings
                 End If
             End If
 
-            If gf_LanPort_Check(3) = True Then
+            If gf_LanPort_Check(XCons.enmSerialList_LanPort.IOB) = True Then
                 Dim returnValue As Boolean
-                returnValue = LanPort(3).PortClose()
-                gf_LanPort_SetButton(3, cmdIOBOpen, cmdIOBClose)
+                returnValue = LanPort(XCons.enmSerialList_LanPort.IOB).PortClose()
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.IOB, cmdIOBOpen, cmdIOBClose)
                 If returnValue Then
                     MessageBox.Show("입출력 LAN포트 끊기에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -83,7 +83,7 @@ Partial Public Class frmSystem_Settings
         Try
             ' The same index is passed as both timer arguments. SelectedIndex is -1 when no item
             ' is chosen, and that value is passed through unchanged.
-            gf_EPLSCIO_TX_OutputTimer(1, cboIOBOutput.SelectedIndex, cboIOBOutput.SelectedIndex)
+            gf_EPLSCIO_TX_OutputTimer(XCons.enmSerialList_ComPort.IOB, cboIOBOutput.SelectedIndex, cboIOBOutput.SelectedIndex)
         Catch ex As Exception
             MessageBox.Show("입출력 출력시간 설정에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -91,7 +91,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdIOBLoop_Click(sender As Object, e As EventArgs) Handles cmdIOBLoop.Click
         Try
-            gf_EPLSCIO_TX_Loop(1, 1, 0)
+            gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, 1, 0)
         Catch ex As Exception
             MessageBox.Show("입출력 루프검지 신호에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -99,7 +99,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdIOBStrobe_Click(sender As Object, e As EventArgs) Handles cmdIOBStrobe.Click
         Try
-            gf_EPLSCIO_TX_Strobe(1, 1, 0)
+            gf_EPLSCIO_TX_Strobe(XCons.enmSerialList_ComPort.IOB, 1, 0)
         Catch ex As Exception
             MessageBox.Show("입출력 스트로브 켜기에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -111,7 +111,7 @@ Partial Public Class frmSystem_Settings
     ''' </summary>
     Private Sub cmdGateLock_Click(sender As Object, e As EventArgs) Handles cmdGateLock.Click
         Try
-            gf_EPLSCIO_TX_GateUp(1, 1)
+            gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 1)
         Catch ex As Exception
             MessageBox.Show("차단기 연결하기에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -119,7 +119,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdGateUnlock_Click(sender As Object, e As EventArgs) Handles cmdGateUnlock.Click
         Try
-            gf_EPLSCIO_TX_GateUp(1, 0)
+            gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 0)
         Catch ex As Exception
             MessageBox.Show("차단기 연결끊기에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -127,7 +127,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdGateUp_Click(sender As Object, e As EventArgs) Handles cmdGateUp.Click
         Try
-            gf_EPLSCIO_TX_GateUp(1, 2)
+            gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 2)
         Catch ex As Exception
             MessageBox.Show("차단기 차단바 열림에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -137,7 +137,7 @@ Partial Public Class frmSystem_Settings
         Try
             ' Lowering uses the same second argument (2) as raising, but through
             ' gf_EPLSCIO_TX_GateDown.
-            gf_EPLSCIO_TX_GateDown(1, 2)
+            gf_EPLSCIO_TX_GateDown(XCons.enmSerialList_ComPort.IOB, 2)
         Catch ex As Exception
             MessageBox.Show("차단기 차단바 닫힘에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -147,8 +147,8 @@ Partial Public Class frmSystem_Settings
         Try
             Dim returnValue As Boolean
             ' Unlike the I/O board, the sign port is opened without a prior check or close.
-            returnValue = ComPort(2).PortOpen()
-            gf_ComPort_SetButton(2, cmdLEDOpen, cmdLEDClose)
+            returnValue = ComPort(XCons.enmSerialList_ComPort.LED).PortOpen()
+            gf_ComPort_SetButton(XCons.enmSerialList_ComPort.LED, cmdLEDOpen, cmdLEDClose)
 
             If returnValue Then
                 MessageBox.Show("전광판 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -163,8 +163,8 @@ Partial Public Class frmSystem_Settings
     Private Sub cmdLEDClose_Click(sender As Object, e As EventArgs) Handles cmdLEDClose.Click
         Try
             Dim returnValue As Boolean
-            returnValue = ComPort(2).PortClose()
-            gf_ComPort_SetButton(2, cmdLEDOpen, cmdLEDClose)
+            returnValue = ComPort(XCons.enmSerialList_ComPort.LED).PortClose()
+            gf_ComPort_SetButton(XCons.enmSerialList_ComPort.LED, cmdLEDOpen, cmdLEDClose)
 
             If returnValue Then
                 MessageBox.Show("전광판 끊기에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -178,7 +178,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdLEDOn_Click(sender As Object, e As EventArgs) Handles cmdLEDOn.Click
         Try
-            gf_EPLSLED_TX_PowerOn(2)
+            gf_EPLSLED_TX_PowerOn(XCons.enmSerialList_ComPort.LED)
         Catch ex As Exception
             MessageBox.Show("전광판 전원켜기에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -186,7 +186,7 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdLEDOff_Click(sender As Object, e As EventArgs) Handles cmdLEDOff.Click
         Try
-            gf_EPLSLED_TX_PowerOff(2)
+            gf_EPLSLED_TX_PowerOff(XCons.enmSerialList_ComPort.LED)
         Catch ex As Exception
             MessageBox.Show("전광판 전원끄기에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

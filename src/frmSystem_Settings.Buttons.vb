@@ -85,23 +85,23 @@ Partial Public Class frmSystem_Settings
                 Check = True
             End If
 
-            If gf_LanPort_Load(XCons.enmSerialList_LanPort.TcpSvr_0) = False Then
+            If gf_LanPort_Load(XCons.enmSerialList_LanPort.Host1) = False Then
                 Check = True
             End If
 
-            If gf_LanPort_Load(XCons.enmSerialList_LanPort.TcpSvr_1) = False Then
+            If gf_LanPort_Load(XCons.enmSerialList_LanPort.Host2) = False Then
                 Check = True
             End If
 
-            If gf_LanPort_Load(XCons.enmSerialList_LanPort.TcpCli_2) = False Then
+            If gf_LanPort_Load(XCons.enmSerialList_LanPort.IOB) = False Then
                 Check = True
             End If
 
-            If gf_ComPort_Load(XCons.enmSerialList_ComPort.Com_0) = False Then
+            If gf_ComPort_Load(XCons.enmSerialList_ComPort.IOB) = False Then
                 Check = True
             End If
 
-            If gf_ComPort_Load(XCons.enmSerialList_ComPort.Com_1) = False Then
+            If gf_ComPort_Load(XCons.enmSerialList_ComPort.LED) = False Then
                 Check = True
             End If
 
@@ -122,35 +122,35 @@ Partial Public Class frmSystem_Settings
             End If
 
             '// 시스템 오류시 나오는 에러코드 텍스트
-            If f_Data_Load(XCons.enmError_File.A_Add) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.System) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.B_Img) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.Host) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.C_In) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.Terminal) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.D_Out) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.Camera) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.E_Recog_In) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.Plate) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.F_Recog_Out) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.IOB) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.H_Display) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.LED1) = False Then
                 Check = True
             End If
 
-            If f_Data_Load(XCons.enmError_File.I_System) = False Then
+            If f_Data_Load(XCons.enmSettings_Tab.LED2) = False Then
                 Check = True
             End If
 
@@ -204,24 +204,24 @@ Partial Public Class frmSystem_Settings
             End If
 
             '// 통신 설정 파일
-            If gf_LanPort_Save(XCons.enmSerialList_LanPort.TcpSvr_0) = False Then
+            If gf_LanPort_Save(XCons.enmSerialList_LanPort.Host1) = False Then
                 Check = True
             End If
 
-            If gf_LanPort_Save(XCons.enmSerialList_LanPort.TcpSvr_1) = False Then
+            If gf_LanPort_Save(XCons.enmSerialList_LanPort.Host2) = False Then
                 Check = True
             End If
 
-            If gf_LanPort_Save(XCons.enmSerialList_LanPort.TcpCli_2) = False Then
+            If gf_LanPort_Save(XCons.enmSerialList_LanPort.IOB) = False Then
                 Check = True
             End If
 
             '// 통신 설정 파일
-            If gf_ComPort_Save(XCons.enmSerialList_ComPort.Com_0) = False Then
+            If gf_ComPort_Save(XCons.enmSerialList_ComPort.IOB) = False Then
                 Check = True
             End If
 
-            If gf_ComPort_Save(XCons.enmSerialList_ComPort.Com_1) = False Then
+            If gf_ComPort_Save(XCons.enmSerialList_ComPort.LED) = False Then
                 Check = True
             End If
 
@@ -250,18 +250,18 @@ Partial Public Class frmSystem_Settings
                 End With
 
                 gf_Database_SetButton(cmdDBOpen, cmdDBClose)
-                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_0, cmdLanOpen1, cmdLanClose1)
-                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_1, cmdLanOpen2, cmdLanClose2)
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdLanOpen1, cmdLanClose1)
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host2, cmdLanOpen2, cmdLanClose2)
                 gf_Camera_SetButton(cmdCameraOpen, cmdCameraClose)
-                ' The I/O board buttons are shared by Com_0 and TcpCli_2. When both pass their
-                ' null check, TcpCli_2 is applied last, and its state is what the buttons show.
-                If gf_ComPort_NullCheck(XCons.enmSerialList_ComPort.Com_0) = True Then
-                    gf_ComPort_SetButton(XCons.enmSerialList_ComPort.Com_0, cmdIOBOpen, cmdIOBClose)
+                ' The I/O board buttons are shared by its COM and LAN slots. When both pass their
+                ' null check, the LAN slot is applied last, and its state is what the buttons show.
+                If gf_ComPort_NullCheck(XCons.enmSerialList_ComPort.IOB) = True Then
+                    gf_ComPort_SetButton(XCons.enmSerialList_ComPort.IOB, cmdIOBOpen, cmdIOBClose)
                 End If
-                If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.TcpCli_2) = True Then
-                    gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpCli_2, cmdIOBOpen, cmdIOBClose)
+                If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.IOB) = True Then
+                    gf_LanPort_SetButton(XCons.enmSerialList_LanPort.IOB, cmdIOBOpen, cmdIOBClose)
                 End If
-                gf_ComPort_SetButton(XCons.enmSerialList_ComPort.Com_1, cmdLEDOpen, cmdLEDClose)
+                gf_ComPort_SetButton(XCons.enmSerialList_ComPort.LED, cmdLEDOpen, cmdLEDClose)
 
                 MessageBox.Show("저장에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
@@ -412,10 +412,10 @@ Partial Public Class frmSystem_Settings
         Try
             ' PortDirectOpen waits for the connection, so the buttons and the result message
             ' (gf_LanPort_Check) show the real link state.
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_0).PortDirectOpen()
-            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_0, cmdLanOpen1, cmdLanClose1)
+            LanPort(XCons.enmSerialList_LanPort.Host1).PortDirectOpen()
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdLanOpen1, cmdLanClose1)
 
-            If gf_LanPort_Check(XCons.enmSerialList_LanPort.TcpSvr_0) = True Then
+            If gf_LanPort_Check(XCons.enmSerialList_LanPort.Host1) = True Then
                 MessageBox.Show("통신 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("통신 연결에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -430,8 +430,8 @@ Partial Public Class frmSystem_Settings
         Try
             ' The success message appears whenever PortClose returns without an exception. No
             ' status check follows.
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_0).PortClose()
-            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_0, cmdLanOpen1, cmdLanClose1)
+            LanPort(XCons.enmSerialList_LanPort.Host1).PortClose()
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdLanOpen1, cmdLanClose1)
 
             MessageBox.Show("통신 끊기에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
@@ -444,7 +444,7 @@ Partial Public Class frmSystem_Settings
     ''' </summary>
     Private Sub cmdLanStatus1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanStatus1.Click
         Try
-            If LanPort(XCons.enmSerialList_LanPort.TcpSvr_0).PortStatus() = True Then
+            If LanPort(XCons.enmSerialList_LanPort.Host1).PortStatus() = True Then
                 MessageBox.Show("통신 연결 상태입니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("통신 끊긴 상태입니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -457,10 +457,10 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdLanOpen2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanOpen2.Click
         Try
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_1).PortDirectOpen()
-            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_1, cmdLanOpen2, cmdLanClose2)
+            LanPort(XCons.enmSerialList_LanPort.Host2).PortDirectOpen()
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host2, cmdLanOpen2, cmdLanClose2)
 
-            If gf_LanPort_Check(XCons.enmSerialList_LanPort.TcpSvr_1) = True Then
+            If gf_LanPort_Check(XCons.enmSerialList_LanPort.Host2) = True Then
                 MessageBox.Show("통신 연결에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("통신 연결에 실패하였습니다.", "에러", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -473,8 +473,8 @@ Partial Public Class frmSystem_Settings
 
     Private Sub cmdTcpClose2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanClose2.Click
         Try
-            LanPort(XCons.enmSerialList_LanPort.TcpSvr_1).PortClose()
-            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.TcpSvr_1, cmdLanOpen2, cmdLanClose2)
+            LanPort(XCons.enmSerialList_LanPort.Host2).PortClose()
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host2, cmdLanOpen2, cmdLanClose2)
 
             MessageBox.Show("통신 끊기에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
@@ -488,7 +488,7 @@ Partial Public Class frmSystem_Settings
     ''' </summary>
     Private Sub cmdLanStatus2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanStatus2.Click
         Try
-            Dim Check As Boolean = LanPort(XCons.enmSerialList_LanPort.TcpSvr_1).PortStatus()
+            Dim Check As Boolean = LanPort(XCons.enmSerialList_LanPort.Host2).PortStatus()
             If Check = True Then
                 MessageBox.Show("호스트 2 연결체크에 성공하였습니다.", "정보", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else

@@ -11,7 +11,7 @@ Partial Public Class frmSystem_Settings
     Private Function f_Data_Load(ByVal anMenu As Integer) As Boolean
         Try
             Select Case anMenu
-                Case 0 '시스템
+                Case XCons.enmSettings_Tab.System '시스템
                     Me.cboDBType.Text = gsDBType
                     Me.cboDBIPv4.Text = gsDBIPv4
                     Me.cboDBPort.Text = gsDBPort
@@ -26,15 +26,15 @@ Partial Public Class frmSystem_Settings
                     ' "0" or other text, leaves it unticked. IIf evaluates both branches and
                     ' returns Object, which is converted to Boolean on assignment.
                     Me.chkUncar.Checked = IIf(gsDBUncar = "1", True, False)
-                Case 1 '포트
+                Case XCons.enmSettings_Tab.Host '포트
                     ' LanPort slots 1 and 2 belong to this tab, and slot 3 belongs to the entry
                     ' controller in Case 5. The slot numbers are fixed per device, so the save
                     ' side must use the same ones.
-                    Me.cboLanPortIP1.Text = LanPort(1).PortIP
-                    Me.cboLanPortIP2.Text = LanPort(2).PortIP
-                    Me.cboLanPortNo1.Text = LanPort(1).PortNo
-                    Me.cboLanPortNo2.Text = LanPort(2).PortNo
-                Case 2 '게이트
+                    Me.cboLanPortIP1.Text = LanPort(XCons.enmSerialList_LanPort.Host1).PortIP
+                    Me.cboLanPortIP2.Text = LanPort(XCons.enmSerialList_LanPort.Host2).PortIP
+                    Me.cboLanPortNo1.Text = LanPort(XCons.enmSerialList_LanPort.Host1).PortNo
+                    Me.cboLanPortNo2.Text = LanPort(XCons.enmSerialList_LanPort.Host2).PortNo
+                Case XCons.enmSettings_Tab.Terminal '게이트
                     Me.cboLocationCode.Text = gsLocationCode
                     Me.cboLocationName.Text = gsLocationName
                     Me.cboTerminalCode.Text = gsTerminalCode
@@ -80,7 +80,7 @@ Partial Public Class frmSystem_Settings
                     Me.dtpAutoPassSTime2.Value = Convert.ToDateTime(Format(Now, "yyyy-MM-dd") & Space(1) & gsAutoPassSTime2)
                     Me.dtpAutoPassETime2.Value = Convert.ToDateTime(Format(Now, "yyyy-MM-dd") & Space(1) & gsAutoPassETime2)
 
-                Case 3 '카메라
+                Case XCons.enmSettings_Tab.Camera '카메라
                     Me.cboCameraCode.Text = CameraPort.CameraCode
                     ' A GainMode outside 1 to 3 matches no Case, so all three radio buttons keep
                     ' whatever state they had.
@@ -98,7 +98,7 @@ Partial Public Class frmSystem_Settings
                     Me.cboCameraLumaMin.Text = CameraPort.LumaMin
                     Me.cboCameraLumaMax.Text = CameraPort.LumaMax
                     Me.cboAgingTime.Text = CameraPort.GainTime
-                Case 4 '번호판
+                Case XCons.enmSettings_Tab.Plate '번호판
                     ' SelectedIndex throws if the stored value is below -1 or not less than the
                     ' item count, and -1 clears the selection. A throw skips every plate field
                     ' after this one, so the item lists must exist and be filled before this runs.
@@ -126,20 +126,20 @@ Partial Public Class frmSystem_Settings
                     Me.chkPlatePass0301.Checked = IIf(gsPlatePass0301 = "1", True, False)
                     Me.chkPlatePass0302.Checked = IIf(gsPlatePass0302 = "1", True, False)
 
-                Case 5 '입출차 통제기
+                Case XCons.enmSettings_Tab.IOB '입출차 통제기
                     ' The controller's network settings come from LanPort(3) and its serial
                     ' settings from ComPort(1). The LED board in Case 6 uses ComPort(2), so the
                     ' two serial devices must not share a slot.
-                    Me.cboIOBLanIP.Text = LanPort(3).PortIP
-                    Me.cboIOBLanPort.Text = LanPort(3).PortNo
-                    Me.cboIOBPortName.Text = ComPort(1).PortName
-                    Me.cboIOBBaudRate.Text = ComPort(1).BaudRate
-                Case 6 'LED전광판
+                    Me.cboIOBLanIP.Text = LanPort(XCons.enmSerialList_LanPort.IOB).PortIP
+                    Me.cboIOBLanPort.Text = LanPort(XCons.enmSerialList_LanPort.IOB).PortNo
+                    Me.cboIOBPortName.Text = ComPort(XCons.enmSerialList_ComPort.IOB).PortName
+                    Me.cboIOBBaudRate.Text = ComPort(XCons.enmSerialList_ComPort.IOB).BaudRate
+                Case XCons.enmSettings_Tab.LED1 'LED전광판
                     ' The LED board port and the message lines share this tab. Each message line
                     ' has a text and a colour value, loaded as two separate strings with no check
                     ' that they belong together.
-                    Me.cboLEDPortName.Text = ComPort(2).PortName
-                    Me.cboLEDBaudRate.Text = ComPort(2).BaudRate
+                    Me.cboLEDPortName.Text = ComPort(XCons.enmSerialList_ComPort.LED).PortName
+                    Me.cboLEDBaudRate.Text = ComPort(XCons.enmSerialList_ComPort.LED).BaudRate
                     Me.cboLEDShowType.Text = gsLEDShowType
                     Me.cboLEDShowTime.Text = gnLEDShowTime
                     Me.cboLEDR1Str.Text = gsLEDR1Str
@@ -166,7 +166,7 @@ Partial Public Class frmSystem_Settings
                     Me.cboLEDD2Str.Text = gsLEDD2Str
                     Me.cboLEDD1Rgb.Text = gsLEDD1Rgb
                     Me.cboLEDD2Rgb.Text = gsLEDD2Rgb
-                Case 7 '입출차안내
+                Case XCons.enmSettings_Tab.LED2 '입출차안내
                     ' This tab holds only the N, S and A message lines. Their port and display
                     ' type come from Case 6, so this tab does not touch ComPort(2).
                     Me.cboLEDN1Str.Text = gsLEDN1Str

@@ -39,12 +39,12 @@ Partial Public Class frmSystem_Settings
             '---------------------------------------------------------------------------------------------------------------------------'
             '> LanPort
             '---------------------------------------------------------------------------------------------------------------------------'
-            modSetting_LanPort.LanPort(1).PortIP = cboLanPortIP1.Text                       '-- IP #1 주소
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.Host1).PortIP = cboLanPortIP1.Text                       '-- IP #1 주소
             ' LanPort slots 1 and 2 are the two network endpoints. Slot 3 is taken later by the
             ' entry/exit terminal, so these indexes must not overlap.
-            modSetting_LanPort.LanPort(2).PortIP = cboLanPortIP2.Text                       '-- IP #2 주소
-            modSetting_LanPort.LanPort(1).PortNo = cboLanPortNo1.Text                       '-- Port #1 주소
-            modSetting_LanPort.LanPort(2).PortNo = cboLanPortNo2.Text                       '-- Port #2 주소
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.Host2).PortIP = cboLanPortIP2.Text                       '-- IP #2 주소
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.Host1).PortNo = cboLanPortNo1.Text                       '-- Port #1 주소
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.Host2).PortNo = cboLanPortNo2.Text                       '-- Port #2 주소
 
             '---------------------------------------------------------------------------------------------------------------------------'
             '> 시설정보
@@ -157,26 +157,26 @@ Partial Public Class frmSystem_Settings
             '---------------------------------------------------------------------------------------------------------------------------'
             '> 입출차 단말기
             '---------------------------------------------------------------------------------------------------------------------------'
-            modSetting_LanPort.LanPort(3).PortIP = cboIOBLanIP.Text                   '-- 단말기 IP 주소
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.IOB).PortIP = cboIOBLanIP.Text                   '-- 단말기 IP 주소
             ' The terminal uses both LanPort slot 3 and ComPort slot 1, and both are saved here.
-            modSetting_LanPort.LanPort(3).PortNo = cboIOBLanPort.Text                 '-- 단말기 PORT
-            modSetting_ComPort.ComPort(1).PortName = cboIOBPortName.Text              '-- 단말기 포트
-            modSetting_ComPort.ComPort(1).BaudRate = cboIOBBaudRate.Text              '-- 단말기 보레이트
+            modSetting_LanPort.LanPort(XCons.enmSerialList_LanPort.IOB).PortNo = cboIOBLanPort.Text                 '-- 단말기 PORT
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.IOB).PortName = cboIOBPortName.Text              '-- 단말기 포트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.IOB).BaudRate = cboIOBBaudRate.Text              '-- 단말기 보레이트
             ' Serial framing is fixed at 8 data bits, 1 stop bit and parity 0, so only the port
             ' name and baud rate come from the form. The values 1 and 0 match StopBits.One and
             ' Parity.None in System.IO.Ports.
-            modSetting_ComPort.ComPort(1).DataBits = "8"                              '-- 단말기 비트
-            modSetting_ComPort.ComPort(1).StopBits = 1                                '-- 단말기 정지비트
-            modSetting_ComPort.ComPort(1).Parity = 0                                  '-- 단말기 보수
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.IOB).DataBits = "8"                              '-- 단말기 비트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.IOB).StopBits = 1                                '-- 단말기 정지비트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.IOB).Parity = 0                                  '-- 단말기 보수
 
             '---------------------------------------------------------------------------------------------------------------------------'
             '> 전광판 설정
             '---------------------------------------------------------------------------------------------------------------------------'
-            modSetting_ComPort.ComPort(2).PortName = cboLEDPortName.Text               '-- 전광판 포트
-            modSetting_ComPort.ComPort(2).BaudRate = cboLEDBaudRate.Text               '-- 전광판 보테이트
-            modSetting_ComPort.ComPort(2).DataBits = "8"                               '-- 전광판 데이터 비트
-            modSetting_ComPort.ComPort(2).StopBits = 1                                 '-- 전광판 데이터 정지비트
-            modSetting_ComPort.ComPort(2).Parity = 0                                   '-- 전광판 데이터 보수
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.LED).PortName = cboLEDPortName.Text               '-- 전광판 포트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.LED).BaudRate = cboLEDBaudRate.Text               '-- 전광판 보테이트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.LED).DataBits = "8"                               '-- 전광판 데이터 비트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.LED).StopBits = 1                                 '-- 전광판 데이터 정지비트
+            modSetting_ComPort.ComPort(XCons.enmSerialList_ComPort.LED).Parity = 0                                   '-- 전광판 데이터 보수
             modSetting_Display.gsLEDShowType = cboLEDShowType.Text                                  '-- 전광판 출력 타입
             ' A blank show time is stored as 0.
             modSetting_Display.gnLEDShowTime = IIf(Len(cboLEDShowTime.Text) < 1, 0, cboLEDShowTime.Text)    '-- 전광판 출력 시간

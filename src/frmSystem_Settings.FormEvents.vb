@@ -112,23 +112,23 @@ Partial Public Class frmSystem_Settings
             gf_Display_SetRgb(cboLEDD2Rgb)
 
             gf_Database_SetButton(cmdDBOpen, cmdDBClose)
-            gf_LanPort_SetButton(1, cmdLanOpen1, cmdLanClose1)
-            gf_LanPort_SetButton(2, cmdLanOpen2, cmdLanClose2)
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdLanOpen1, cmdLanClose1)
+            gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host2, cmdLanOpen2, cmdLanClose2)
 
             gf_Camera_SetButton(cmdCameraOpen, cmdCameraClose)
 
             ' Both the serial and the LAN call target the same I/O board buttons. When both checks
             ' pass, the LAN call runs last, so its button setup is the one that remains.
-            If gf_ComPort_NullCheck(1) = True Then
-                gf_ComPort_SetButton(1, cmdIOBOpen, cmdIOBClose)
+            If gf_ComPort_NullCheck(XCons.enmSerialList_ComPort.IOB) = True Then
+                gf_ComPort_SetButton(XCons.enmSerialList_ComPort.IOB, cmdIOBOpen, cmdIOBClose)
             End If
-            If gf_LanPort_NullCheck(1) = True Then
+            If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.Host1) = True Then
                 ' The I/O board uses LAN index 1, the same index as cmdLanOpen1/cmdLanClose1
                 ' above.
-                gf_LanPort_SetButton(1, cmdIOBOpen, cmdIOBClose)
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdIOBOpen, cmdIOBClose)
             End If
 
-            gf_ComPort_SetButton(2, cmdLEDOpen, cmdLEDClose)
+            gf_ComPort_SetButton(XCons.enmSerialList_ComPort.LED, cmdLEDOpen, cmdLEDClose)
 
             ' Saved settings are loaded only after every option list is filled, so each saved
             ' value has a populated list to be chosen from.

@@ -10,7 +10,7 @@ Module modDevice_EPLS_CIO_TX
 
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_Reset(3) = True Then
+            If gf_EPLSLIO_TX_Reset(XCons.enmSerialList_LanPort.IOB) = True Then
                 gf_EPLSCIO_TX_Reset = True
             Else
                 gf_EPLSCIO_TX_Reset = False
@@ -52,7 +52,7 @@ Module modDevice_EPLS_CIO_TX
 
         ' Like reset, a NONE port passes the command to index 3 before any port check.
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_Version(3) = True Then
+            If gf_EPLSLIO_TX_Version(XCons.enmSerialList_LanPort.IOB) = True Then
                 gf_EPLSCIO_TX_Version = True
             Else
                 gf_EPLSCIO_TX_Version = False
@@ -94,7 +94,7 @@ Module modDevice_EPLS_CIO_TX
         ComPort(Index).Alive = False
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_Status(3) = True Then
+            If gf_EPLSLIO_TX_Status(XCons.enmSerialList_LanPort.IOB) = True Then
                 gf_EPLSCIO_TX_Status = True
             Else
                 gf_EPLSCIO_TX_Status = False
@@ -131,7 +131,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_Loop(Index As Integer, anCh1 As Integer, anCh2 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_Loop(3, anCh1, anCh2) Then
+            If gf_EPLSLIO_TX_Loop(XCons.enmSerialList_LanPort.IOB, anCh1, anCh2) Then
                 gf_EPLSCIO_TX_Loop = True
             Else
                 gf_EPLSCIO_TX_Loop = False
@@ -171,7 +171,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_Strobe(Index As Integer, anCh1 As Integer, anCh2 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_Strobe(3, anCh1, anCh2) Then
+            If gf_EPLSLIO_TX_Strobe(XCons.enmSerialList_LanPort.IOB, anCh1, anCh2) Then
                 gf_EPLSCIO_TX_Strobe = True
             Else
                 gf_EPLSCIO_TX_Strobe = False
@@ -210,7 +210,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_GateUp(Index As Integer, anCh1 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_GateUp(3, anCh1) Then
+            If gf_EPLSLIO_TX_GateUp(XCons.enmSerialList_LanPort.IOB, anCh1) Then
                 gf_EPLSCIO_TX_GateUp = True
             Else
                 gf_EPLSCIO_TX_GateUp = False
@@ -248,7 +248,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_GateDown(Index As Integer, anCh1 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_GateDown(3, anCh1) Then
+            If gf_EPLSLIO_TX_GateDown(XCons.enmSerialList_LanPort.IOB, anCh1) Then
                 gf_EPLSCIO_TX_GateDown = True
             Else
                 gf_EPLSCIO_TX_GateDown = False
@@ -286,7 +286,7 @@ Module modDevice_EPLS_CIO_TX
     Public Function gf_EPLSCIO_TX_OutputTimer(Index As Integer, anCh1 As Integer, anCh2 As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            If gf_EPLSLIO_TX_OutputTimer(3, anCh1, anCh2) Then
+            If gf_EPLSLIO_TX_OutputTimer(XCons.enmSerialList_LanPort.IOB, anCh1, anCh2) Then
                 gf_EPLSCIO_TX_OutputTimer = True
             Else
                 gf_EPLSCIO_TX_OutputTimer = False

@@ -67,7 +67,7 @@ Module modDevice_EPLS_LED_TX
 
         ' With no port the I/O controller handles the request and its result is returned.
         If ComPort(Index).PortName = "NONE" Then
-            Return gf_EPLSLIO_TX_LEDPowerOn(3)
+            Return gf_EPLSLIO_TX_LEDPowerOn(XCons.enmSerialList_LanPort.IOB)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -108,7 +108,7 @@ Module modDevice_EPLS_LED_TX
     Public Function gf_EPLSLED_TX_PowerOff(ByVal Index As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            Return gf_EPLSLIO_TX_LEDPowerOff(3)
+            Return gf_EPLSLIO_TX_LEDPowerOff(XCons.enmSerialList_LanPort.IOB)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -147,7 +147,7 @@ Module modDevice_EPLS_LED_TX
     Public Function gf_EPLSLED_TX_Setting(ByVal Index As Integer) As Boolean
 
         If ComPort(Index).PortName = "NONE" Then
-            Return gf_EPLSLIO_TX_LEDSettings(3)
+            Return gf_EPLSLIO_TX_LEDSettings(XCons.enmSerialList_LanPort.IOB)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -196,7 +196,7 @@ Module modDevice_EPLS_LED_TX
         ' With no port configured the request goes to the I/O controller and its result is
         ' returned.
         If ComPort(Index).PortName = "NONE" Then
-            Return gf_EPLSLIO_TX_LEDKeep(3, anType, asColor1, asText1, asColor2, asText2, asColor3, asText3, asColor4, asText4)
+            Return gf_EPLSLIO_TX_LEDKeep(XCons.enmSerialList_LanPort.IOB, anType, asColor1, asText1, asColor2, asText2, asColor3, asText3, asColor4, asText4)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False
@@ -501,7 +501,7 @@ Module modDevice_EPLS_LED_TX
 
         ' As in gf_EPLSLED_TX_Keep, the I/O controller's result comes back here.
         If ComPort(Index).PortName = "NONE" Then
-            Return gf_EPLSLIO_TX_LEDShow(3, anType, asColor1, asText1, asColor2, asText2)
+            Return gf_EPLSLIO_TX_LEDShow(XCons.enmSerialList_LanPort.IOB, anType, asColor1, asText1, asColor2, asText2)
         End If
 
         If (gf_ComPort_Check(Index) = False) Then Return False

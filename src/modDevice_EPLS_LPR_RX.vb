@@ -246,7 +246,7 @@ ErrHandle:
                 lTmpData_2 = 1
         End Select
 
-        If gf_EPLSCIO_TX_Loop(1, lTmpData_1, lTmpData_2) Then
+        If gf_EPLSCIO_TX_Loop(XCons.enmSerialList_ComPort.IOB, lTmpData_1, lTmpData_2) Then
 
             Call gf_Log_Keep(SectionName, "게이트 촬영 수신에 성공하였습니다.")
 
@@ -270,7 +270,7 @@ ErrHandle:
     Public Function gf_EPLSLPR_RX_GateUp(Index As Integer, asData As String) As Boolean
         On Error GoTo ErrHandle
 
-        If gf_EPLSCIO_TX_GateUp(1, 2) Then
+        If gf_EPLSCIO_TX_GateUp(XCons.enmSerialList_ComPort.IOB, 2) Then
 
             With frmApp_Main.DisplayTimer
                 .Stop()
@@ -302,7 +302,7 @@ ErrHandle:
     Public Function gf_EPLSLPR_RX_GateDown(Index As Integer, asData As String) As Boolean
         On Error GoTo ErrHandle
 
-        If gf_EPLSCIO_TX_GateDown(1, 2) Then
+        If gf_EPLSCIO_TX_GateDown(XCons.enmSerialList_ComPort.IOB, 2) Then
             With frmApp_Main.DisplayTimer
                 .Stop()
                 .Interval = IIf(gnLEDShowTime > 0, gnLEDShowTime * 1000, 8000)
@@ -460,7 +460,7 @@ ErrHandle:
             .Start()
         End With
 
-        If gf_EPLSLED_TX_Show(2, lShowType, sColor1, sText1, sColor2, sText2) Then
+        If gf_EPLSLED_TX_Show(XCons.enmSerialList_ComPort.LED, lShowType, sColor1, sText1, sColor2, sText2) Then
             Call gf_Log_Keep(SectionName, "전광판 화면 출력 수신에 성공하였습니다.")
 
             Call gf_EPLSLPR_TX_LEDShow(Index, 0)
@@ -482,7 +482,7 @@ ErrHandle:
     Public Function gf_EPLSLPR_RX_LEDOn(Index As Integer, asData As String) As Boolean
         On Error GoTo ErrHandle
 
-        If gf_EPLSLED_TX_PowerOn(2) Then
+        If gf_EPLSLED_TX_PowerOn(XCons.enmSerialList_ComPort.LED) Then
             Call gf_Log_Keep(SectionName, "전광판 전원 켜기 수신에 성공하였습니다.")
 
             Call gf_EPLSLPR_TX_LEDOn(Index, 0)
@@ -504,7 +504,7 @@ ErrHandle:
     Public Function gf_EPLSLPR_RX_LEDOff(Index As Integer, asData As String) As Boolean
         On Error GoTo ErrHandle
 
-        If gf_EPLSLED_TX_PowerOff(2) Then
+        If gf_EPLSLED_TX_PowerOff(XCons.enmSerialList_ComPort.LED) Then
             Call gf_Log_Keep(SectionName, "전광판 전원 끄기 수신에 성공하였습니다.")
 
             Call gf_EPLSLPR_TX_LEDOff(Index, 0)

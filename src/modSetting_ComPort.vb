@@ -4,15 +4,15 @@ Module modSetting_ComPort
     ''' An upper bound of 2 gives slots 0 to 2. Only 1 and 2 get a text box, and the checks below
     ''' reject index 0.
     ''' </summary>
-    Public ComPort(2) As clsComPort
+    Public ComPort(XCons.enmSerialList_ComPort.LED) As clsComPort
 
     Public Function gf_ComPort_Create(Index As Integer) As Boolean
         Try
             ComPort(Index) = New clsComPort
             ComPort(Index).PortIndex = Index
             Select Case Index
-                Case 1 : ComPort(Index).TxtBox = frmApp_Main.txtComport1
-                Case 2 : ComPort(Index).TxtBox = frmApp_Main.txtComport2
+                Case XCons.enmSerialList_ComPort.IOB : ComPort(Index).TxtBox = frmApp_Main.txtComport1
+                Case XCons.enmSerialList_ComPort.LED : ComPort(Index).TxtBox = frmApp_Main.txtComport2
             End Select
             ' A missing or short settings file is only logged by the load. Creation still returns
             ' True.

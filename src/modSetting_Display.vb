@@ -528,7 +528,7 @@ Module modSetting_Display
             End If
 
             ' 실제 전광판 작동
-            gf_EPLSLED_TX_Keep(2, lnShowType, lsColor1, lsText1, lsColor2, lsText2, lsColor3, lsText3, lsColor4, lsText4)
+            gf_EPLSLED_TX_Keep(XCons.enmSerialList_ComPort.LED, lnShowType, lsColor1, lsText1, lsColor2, lsText2, lsColor3, lsText3, lsColor4, lsText4)
 
             Return True
 
@@ -586,7 +586,7 @@ Module modSetting_Display
             End If
 
             ' 실제 전광판 작동
-            gf_EPLSLED_TX_Show(2, lnShowType, lsColor1, lsText1, lsColor2, lsText2)
+            gf_EPLSLED_TX_Show(XCons.enmSerialList_ComPort.LED, lnShowType, lsColor1, lsText1, lsColor2, lsText2)
 
             ' 정지시간 이후 대기모드로
             With My.Forms.frmApp_Main.DisplayTimer

@@ -25,11 +25,11 @@ Module modSetting_LanPort
             LanPort(Index) = New clsLanPort
             LanPort(Index).PortIndex = Index
             Select Case Index
-                Case 1
+                Case XCons.enmSerialList_LanPort.Host1
                     LanPort(Index).TxtBox = frmApp_Main.txtLanport1
-                Case 2
+                Case XCons.enmSerialList_LanPort.Host2
                     LanPort(Index).TxtBox = frmApp_Main.txtLanport2
-                Case 3
+                Case XCons.enmSerialList_LanPort.IOB
                     LanPort(Index).TxtBox = frmApp_Main.txtLanport3
             End Select
             Call gf_LanPort_Load(Index)
