@@ -122,10 +122,8 @@ Partial Public Class frmSystem_Settings
             If gf_ComPort_NullCheck(XCons.enmSerialList_ComPort.IOB) = True Then
                 gf_ComPort_SetButton(XCons.enmSerialList_ComPort.IOB, cmdIOBOpen, cmdIOBClose)
             End If
-            If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.Host1) = True Then
-                ' The I/O board uses LAN index 1, the same index as cmdLanOpen1/cmdLanClose1
-                ' above.
-                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host1, cmdIOBOpen, cmdIOBClose)
+            If gf_LanPort_NullCheck(XCons.enmSerialList_LanPort.IOB) = True Then
+                gf_LanPort_SetButton(XCons.enmSerialList_LanPort.IOB, cmdIOBOpen, cmdIOBClose)
             End If
 
             gf_ComPort_SetButton(XCons.enmSerialList_ComPort.LED, cmdLEDOpen, cmdLEDClose)

@@ -192,10 +192,12 @@ Public Class SettingsTests
             said.AddRange(Messages)
         Next
         Dim up = {LanPort(1).PortStatus, LanPort(3).PortStatus, f.cmdLanOpen1.Enabled, f.cmdIOBOpen.Enabled}
-        LanPort(1).PortClose() : LanPort(3).PortClose() ' else their receive threads outlive the run
+        LanPort(3).PortClose() : f.cmdClose.PerformClick()
+        up = up.Concat({OpenSettings().cmdIOBOpen.Enabled}).ToArray() ' reopened, it shows the board's own link, not host 1's
+        LanPort(1).PortClose() ' else its receive thread outlives the run
         l.Stop()
         Assert.That(said, [Is].EqualTo({"OK정보", "OK정보"}))
-        Assert.That(up, [Is].EqualTo({True, True, False, False}))
+        Assert.That(up, [Is].EqualTo({True, True, False, False, True}))
     End Sub
 
     <Test>
