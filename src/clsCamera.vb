@@ -53,7 +53,7 @@ Public Class clsCamera
     Private grabFilePath As String = String.Empty
 
     ''' <summary> 계절 </summary>
-    Private lnSeasion As Integer = 1
+    Private lnSeason As Integer = 1
     ''' <summary> 날씨 </summary>
     Private lnWeather As Integer = 1
     ''' <summary> 게인 모드(자동/수동) </summary>
@@ -83,7 +83,7 @@ Public Class clsCamera
         grabLuma = 100
         grabLumaMin = 60
         grabLumaMax = 130
-        lnSeasion = 1
+        lnSeason = 1
         lnWeather = 1
         ' The constructor sets the gain mode to 1, replacing the field initializer's 0.
         lnGainMode = 1
@@ -199,12 +199,12 @@ Public Class clsCamera
         End Get
     End Property
 
-    Public Property Seasion As Integer
+    Public Property Season As Integer
         Set(value As Integer)
-            lnSeasion = value
+            lnSeason = value
         End Set
         Get
-            Return lnSeasion
+            Return lnSeason
         End Get
     End Property
 

@@ -84,15 +84,13 @@ Public Class frmCamera_Find
 
     Private Sub cmdCancel_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancel.Click
         Try
-            Dim strCam As String = String.Empty
             With CameraPort
-                ' Releasing only clears both codes. strCam stays empty, so the settings combo is
-                ' blanked.
+                ' Releasing only clears both codes, and the settings combo is blanked.
                 .CameraCode = "" : .SerialCode = ""
             End With
 
             If gbAppSet Then
-                frmSystem_Settings.cboCameraCode.Text = strCam
+                frmSystem_Settings.cboCameraCode.Text = String.Empty
             End If
 
             Me.Close()

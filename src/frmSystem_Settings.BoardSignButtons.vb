@@ -79,7 +79,7 @@ Partial Public Class frmSystem_Settings
         End Try
     End Sub
 
-    Private Sub cmdIOBOutput1_Click(sender As Object, e As EventArgs) Handles cmdIOBOutput.Click
+    Private Sub cmdIOBOutput_Click(sender As Object, e As EventArgs) Handles cmdIOBOutput.Click
         Try
             ' The same index is passed as both timer arguments. SelectedIndex is -1 when no item
             ' is chosen, and that value is passed through unchanged.

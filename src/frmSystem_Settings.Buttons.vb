@@ -471,7 +471,7 @@ Partial Public Class frmSystem_Settings
         End Try
     End Sub
 
-    Private Sub cmdTcpClose2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanClose2.Click
+    Private Sub cmdLanClose2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLanClose2.Click
         Try
             LanPort(XCons.enmSerialList_LanPort.Host2).PortClose()
             gf_LanPort_SetButton(XCons.enmSerialList_LanPort.Host2, cmdLanOpen2, cmdLanClose2)

@@ -211,9 +211,9 @@ Module modSetting_Camera
 
             SR.Close()
 
-            Dim GainRaw As Integer = 0
-            Dim GainETime As Integer = 0
-            Dim GainSTime As Integer = 0
+            Dim f_GainRaw As Integer = 0
+            Dim f_ExposeTimeRaw As Integer = 0
+            Dim f_ExposeTimeAbs As Integer = 0
 
             With CameraPort
                 f_Index = -1
@@ -227,13 +227,12 @@ Module modSetting_Camera
                 .GainTime = CInt(List.Item(f_Index))
                 f_Index = f_Index + 1
                 ' Positions 5 and 6 hold ExposureTimeAbs and ExposureTimeRaw as written by
-                ' gf_Camera_Save, despite the local names. Positions 0 to 8 must stay in step with
-                ' the List.Add order there.
-                GainRaw = CInt(List.Item(f_Index))
+                ' gf_Camera_Save. Positions 0 to 8 must stay in step with the List.Add order there.
+                f_GainRaw = CInt(List.Item(f_Index))
                 f_Index = f_Index + 1
-                GainSTime = CInt(List.Item(f_Index))
+                f_ExposeTimeAbs = CInt(List.Item(f_Index))
                 f_Index = f_Index + 1
-                GainETime = CInt(List.Item(f_Index))
+                f_ExposeTimeRaw = CInt(List.Item(f_Index))
                 f_Index = f_Index + 1
                 .LumaMin = CInt(List.Item(f_Index))
                 f_Index = f_Index + 1
@@ -242,9 +241,9 @@ Module modSetting_Camera
                 ' CameraPort keeps whatever GainRaw and exposure it already had, though the file
                 ' values are still parsed.
                 If .GainMode = 3 Then
-                    .GainRaw = GainRaw
-                    .ExposureTimeAbs = GainSTime
-                    .ExposureTimeRaw = GainETime
+                    .GainRaw = f_GainRaw
+                    .ExposureTimeAbs = f_ExposeTimeAbs
+                    .ExposureTimeRaw = f_ExposeTimeRaw
                 End If
 
             End With
@@ -770,7 +769,7 @@ Module modSetting_Camera
 
             gf_Log_Keep(SectionName, "카메라 수동 밝기 설정을 실행하였습니다.")
 
-            CameraPort.Seasion = nSNTime
+            CameraPort.Season = nSNTime
 
             ' Moves Weather one state per call from the last Luma. 1 goes to 2 when dark and to 3
             ' when bright. 2 goes to 4 when dark and to 1 when bright. 3 goes to 1 when dark and
