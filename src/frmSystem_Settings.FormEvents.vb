@@ -35,7 +35,7 @@ Partial Public Class frmSystem_Settings
             gf_Gate_SetGateType(cboGateType)
             gf_Gate_SetGateMode(cboGateMode)
             gf_Gate_SetGateOpen(cboGateOpen)
-            gf_Terminal_SetGateDown(cboGateDown)
+            gf_Gate_SetGateDown(cboGateDown)
 
             gf_Camera_SetGain(cboCameraGain)
             gf_Camera_SetShutter(cboCameraShutter)

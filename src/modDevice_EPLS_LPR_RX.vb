@@ -336,7 +336,6 @@ ErrHandle:
         Dim saTmpDat() As String
         Dim lShowType As Integer
         Dim lShowTime As Integer
-        Dim sTmpData As String
         Dim sColor1 As String
         Dim sColor2 As String
         Dim sText1 As String
@@ -401,9 +400,7 @@ ErrHandle:
             End If
         Next
 
-        sTmpData = saTmpDat(29)
-
-        Select Case sTmpData
+        Select Case saTmpDat(29)
             Case "30"   ' 미사용
                 lShowTime = gnLEDShowTime
             Case "31"   ' 30초

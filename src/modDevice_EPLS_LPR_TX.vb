@@ -192,10 +192,10 @@ Module modDevice_EPLS_LPR_TX
 
         ' This reply is a text message sent with DataWrite, not a byte frame. It has no STX, LEN,
         ' check sum or ETX bytes.
-        Dim asProvice As String = String.Empty
-        Dim asGroup As String = String.Empty
-        Dim asRegist As String = String.Empty
-        Dim asNumber As String = String.Empty
+        Dim sProvince As String = String.Empty
+        Dim sGroup As String = String.Empty
+        Dim sRegist As String = String.Empty
+        Dim sNumber As String = String.Empty
 
         gf_EPLSLPR_TX_Data = False
         If gf_LanPort_Check(Index) = False Then
@@ -205,17 +205,17 @@ Module modDevice_EPLS_LPR_TX
         Try
             ' The plate text is split into four parts, which are sent in this order after the
             ' reply flag.
-            Call gf_Engine_Split(asPlateID, asProvice, asGroup, asRegist, asNumber)
+            Call gf_Engine_Split(asPlateID, sProvince, sGroup, sRegist, sNumber)
 
             ' The layout is Y&province&group&regist&number&gate&date time&file, followed by a
             ' Chr(0) terminator. An empty part still writes its separator, so the field positions
             ' do not move. An '&' inside any value would add a field for a reader that splits on
             ' '&'.
             sVal &= "Y&"
-            sVal &= asProvice & "&"
-            sVal &= asGroup & "&"
-            sVal &= asRegist & "&"
-            sVal &= asNumber & "&"
+            sVal &= sProvince & "&"
+            sVal &= sGroup & "&"
+            sVal &= sRegist & "&"
+            sVal &= sNumber & "&"
             sVal &= asGateID + "&"
             ' asDate is cut by position: characters 1-10, one space, then characters 12-19.
             ' Character 11 is dropped, so the input must have its date in the first 10 characters

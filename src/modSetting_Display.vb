@@ -227,8 +227,8 @@ Module modSetting_Display
         Dim lsFilePath As String = String.Empty
 		Dim lsFileName As String = String.Empty
 		
-		Dim lnHandle As Integer
-        lnHandle = 0
+		Dim lnIndex As Integer
+        lnIndex = 0
 
         Dim aFileData As New ArrayList
         Dim aFileStream As StreamWriter
@@ -313,8 +313,8 @@ Module modSetting_Display
             ' holds a full snapshot.
             aFileStream = New StreamWriter(lsFilePath)
 			
-            For lnHandle = 0 To aFileData.Count - 1
-                aFileStream.WriteLine(aFileData(lnHandle))
+            For lnIndex = 0 To aFileData.Count - 1
+                aFileStream.WriteLine(aFileData(lnIndex))
             Next
 			
             aFileStream.Close()
@@ -341,8 +341,8 @@ Module modSetting_Display
         Dim lsFilePath As String = String.Empty
 		Dim lsFileName As String = String.Empty
 		
-		Dim lnHandle As Integer
-		lnHandle = -1
+		Dim lnIndex As Integer
+		lnIndex = -1
 		
         Dim aFileData As New ArrayList
         Dim aFileStream As StreamReader
@@ -372,79 +372,79 @@ Module modSetting_Display
             aFileStream.Close()
             aFileStream = Nothing
 			
-			lnHandle = -1
+			lnIndex = -1
 			
-            lnHandle = lnHandle + 1 : gsLEDShowType = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDShowType = aFileData(lnIndex)
 			' With Option Strict Off this converts the line's text to Integer at run time. Text
 			' that is not numeric throws here, after gsLEDShowType has already been replaced. A
 			' missing second line assigns Nothing, which becomes 0.
-			lnHandle = lnHandle + 1 : gnLEDShowTime = aFileData(lnHandle)
+			lnIndex = lnIndex + 1 : gnLEDShowTime = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDN1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN2Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN3Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN4Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDN1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN2Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN3Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN4Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDN1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN2Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN3Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDN4Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDN1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN2Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN3Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDN4Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDS1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS2Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS3Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS4Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDS1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS2Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS3Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS4Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDS1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS2Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS3Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDS4Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDS1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS2Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS3Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDS4Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDA1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA2Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA3Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA4Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDA1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA2Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA3Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA4Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDA1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA2Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA3Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDA4Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDA1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA2Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA3Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDA4Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDR1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDR2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDR1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDR2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDR1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDR2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDR1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDR2Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDF1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDF2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDF1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDF2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDF1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDF2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDF1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDF2Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDM1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDM2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDM1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDM2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDM1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDM2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDM1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDM2Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDL1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDL2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDL1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDL2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDL1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDL2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDL1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDL2Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDU1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDU2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDU1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDU2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDU1Rgb = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDU2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDU1Rgb = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDU2Rgb = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDD1Str = aFileData(lnHandle)
-			lnHandle = lnHandle + 1 : gsLEDD2Str = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDD1Str = aFileData(lnIndex)
+			lnIndex = lnIndex + 1 : gsLEDD2Str = aFileData(lnIndex)
 			
-            lnHandle = lnHandle + 1 : gsLEDD1Rgb = aFileData(lnHandle)
-            lnHandle = lnHandle + 1 : gsLEDD2Rgb = aFileData(lnHandle)
+            lnIndex = lnIndex + 1 : gsLEDD1Rgb = aFileData(lnIndex)
+            lnIndex = lnIndex + 1 : gsLEDD2Rgb = aFileData(lnIndex)
 			
             Return True
 			
@@ -689,14 +689,14 @@ Module modSetting_Display
 		
 		Try
 			
-			Dim lnHandle As Integer
+			Dim lnIndex As Integer
             Dim cbxObj As System.Windows.Forms.ComboBox = CType(Obj, System.Windows.Forms.ComboBox)
 
             cbxObj.Items.Clear()
 
             ' Items are "1" to "100", so SelectedIndex 0 means 1 second rather than 0.
-            For lnHandle = 1 To 100
-                cbxObj.Items.Add(CStr(lnHandle))
+            For lnIndex = 1 To 100
+                cbxObj.Items.Add(CStr(lnIndex))
             Next
 
             cbxObj.SelectedIndex = 0

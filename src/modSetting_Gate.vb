@@ -129,7 +129,7 @@ Module modSetting_Gate
     ''' by one line on the next read.
     ''' </summary>
     Public Function gf_Gate_Save() As Boolean
-        Dim lsData As String = String.Empty
+        Dim lsPath As String = String.Empty
         Dim lsFold As String = String.Empty
         Dim lsFile As String = String.Empty
         Dim liIndex As Integer = 0
@@ -142,7 +142,7 @@ Module modSetting_Gate
             lsFold = gsAppPath & "Ini\"
             lsFile = "GATE.ini"
 
-            lsData = lsFold & lsFile '### File Name ###
+            lsPath = lsFold & lsFile '### File Name ###
             larrData.Add(gsLocationCode)
             larrData.Add(gsLocationName)
             larrData.Add(gsTerminalCode)
@@ -178,7 +178,7 @@ Module modSetting_Gate
 
             ' The file is overwritten, not appended. A field holding Nothing is written as an
             ' empty line.
-            ltWriter = New IO.StreamWriter(lsData)
+            ltWriter = New IO.StreamWriter(lsPath)
 
             For liIndex = 0 To larrData.Count - 1
                 ltWriter.WriteLine(larrData(liIndex))
@@ -200,10 +200,10 @@ Module modSetting_Gate
     ''' constructor, is logged, and returns False with no field changed.
     ''' </summary>
     Public Function gf_Gate_Load() As Boolean
-        Dim lsData As String = String.Empty
+        Dim lsPath As String = String.Empty
         Dim lsFold As String = String.Empty
         Dim lsFile As String = String.Empty
-        Dim lsGate As String = String.Empty
+        Dim lsLine As String = String.Empty
         Dim liIndex As Integer = -1
         Dim ltReader As IO.StreamReader = Nothing
         Dim larrData As New ArrayList
@@ -212,16 +212,16 @@ Module modSetting_Gate
             lsFold = gsAppPath & "Ini\"
             lsFile = "GATE.ini"
 
-            lsData = lsFold & lsFile '### File Name ###
+            lsPath = lsFold & lsFile '### File Name ###
 
-            ltReader = New IO.StreamReader(lsData)
+            ltReader = New IO.StreamReader(lsPath)
 
             ' The final Nothing from ReadLine is added too, so the list is one entry longer than
             ' the line count.
             Do
-                lsGate = ltReader.ReadLine()
-                larrData.Add(lsGate)
-            Loop Until lsGate Is Nothing
+                lsLine = ltReader.ReadLine()
+                larrData.Add(lsLine)
+            Loop Until lsLine Is Nothing
 
             ltReader.Close()
             ltReader = Nothing
@@ -487,7 +487,7 @@ Module modSetting_Gate
         End Try
     End Function
 
-    Public Function gf_Terminal_SetGateDown(ByVal Obj As Object) As Boolean
+    Public Function gf_Gate_SetGateDown(ByVal Obj As Object) As Boolean
         Try
             Dim liIndex As Integer
             Dim ltObj As ComboBox
