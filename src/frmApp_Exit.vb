@@ -18,7 +18,7 @@ Public Class frmApp_Exit
 
     End Sub
 
-    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Form_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 
@@ -47,17 +47,17 @@ Public Class frmApp_Exit
         '={-----------------------------------------
         '= 변수 설정
         '={-----------------------------------------
-        Dim lsBtnNum As Integer
+        Dim lnBtnNum As Integer
 
         ' The digit comes from the last character of the clicked button's name, e.g. "cmdNum7"
         ' gives 7, so every keypad button's name must end with its own digit.
-        lsBtnNum = Microsoft.VisualBasic.Right(sender.Name, 1)
+        lnBtnNum = Microsoft.VisualBasic.Right(sender.Name, 1)
 
         '={-----------------------------------------
         '= 숫자값 입력하기
         '={-----------------------------------------
         Try
-            txtPass.Text = txtPass.Text & lsBtnNum
+            txtPass.Text = txtPass.Text & lnBtnNum
         Catch ex As Exception
 
         End Try

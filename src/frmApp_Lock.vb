@@ -15,7 +15,7 @@ Public Class frmApp_Lock
 
     End Sub
 
-    Private Sub frmSystem_Lock_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Form_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
     Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.Activated
@@ -40,9 +40,9 @@ Public Class frmApp_Lock
 
         ' The digit comes from the last character of the button's name, so cmdNum7 appends 7.
         ' Renaming a button breaks this.
-        Dim lsNum As Integer = CInt(Strings.Right(sender.Name, 1))
+        Dim lnNum As Integer = CInt(Strings.Right(sender.Name, 1))
         Try
-            txtPass.Text = txtPass.Text & lsNum
+            txtPass.Text = txtPass.Text & lnNum
         Catch ex As Exception
 
         End Try

@@ -378,7 +378,7 @@ Public Class frmApp_Main
             labLuma.Text = "명암 : " & CameraPort.Luma.ToString
             labGainRaw.Text = "밝기 : " & CameraPort.GainRaw.ToString
             labExposureTimeRaw.Text = "셔터 : " & CameraPort.ExposureTimeRaw.ToString
-            labWeather.Text = "날씨 : " & CameraPort.WeatherDesc.ToString
+            labWeather.Text = "날씨 : " & CameraPort.WeatherDesc
 
             ' As in Form_Start, the status poll restarts and runs once immediately.
             CheckTimer.Stop()
@@ -506,7 +506,7 @@ Public Class frmApp_Main
                 labLuma.Text = "명암 : " & CameraPort.Luma.ToString
                 labGainRaw.Text = "밝기 : " & CameraPort.GainRaw.ToString
                 labExposureTimeRaw.Text = "셔터 : " & CameraPort.ExposureTimeRaw.ToString
-                labWeather.Text = "날씨 : " & CameraPort.WeatherDesc.ToString
+                labWeather.Text = "날씨 : " & CameraPort.WeatherDesc
 
                 Call gf_Log_keep(SectionName, "폼상태 타이머 성공하였습니다.")
             Catch ex As Exception
@@ -1108,7 +1108,7 @@ Public Class frmApp_Main
             labLuma.Text = "명암 : " & CameraPort.Luma.ToString
             labGainRaw.Text = "밝기 : " & CameraPort.GainRaw.ToString
             labExposureTimeRaw.Text = "셔터 : " & CameraPort.ExposureTimeRaw.ToString
-            labWeather.Text = "날씨 : " & CameraPort.WeatherDesc.ToString
+            labWeather.Text = "날씨 : " & CameraPort.WeatherDesc
         Catch ex As Exception
             Call gf_Log_keep(SectionName, "카메라 수신중 오류가 발생하였습니다." & Space(1) & "(원인 : " & ex.ToString & ")")
         End Try
@@ -1131,7 +1131,7 @@ Public Class frmApp_Main
         Try
             ' 번호판 상태 FLAG 초기화
             Dim lbPlateCar As Boolean = False
-            Dim lbPlateBus As Boolean = False
+            Dim lbPlateUnread As Boolean = False
             Dim lbPlateMyCar As Boolean = False
             Dim lbPlateLimit As Boolean = False
 
@@ -1144,7 +1144,7 @@ Public Class frmApp_Main
 
             ' 1) 번호판 인식 여부 (0000 = 미인식)
             If gsPlateID = "0000" Then
-                lbPlateBus = True ' 미인식
+                lbPlateUnread = True ' 미인식
             Else
                 lbPlateCar = True ' 인식 됨
             End If
@@ -1162,8 +1162,7 @@ Public Class frmApp_Main
             ' CInt drops leading zeros, so gate code "03" is searched as "3" in DATA_GATE_SEL. A
             ' non-numeric code throws here, before anything is shown or saved, and the function
             ' returns False.
-            Dim lnIDGateCode As Integer = CInt(gsGateCode)
-            Dim lsIDGateCode As String = lnIDGateCode.ToString()
+            Dim lsIDGateCode As String = CInt(gsGateCode).ToString()
 
             Dim lsIDWeekName As String = gf_Date_NowWeekName()
 
@@ -1215,12 +1214,12 @@ Public Class frmApp_Main
             ' overrides all three. Exactly one flag is left True for the Select Case True blocks
             ' below.
             If lbPlateMyCar = True Then
-                lbPlateBus = False
+                lbPlateUnread = False
                 lbPlateCar = False
             End If
 
             If lbPlateLimit = True Then
-                lbPlateBus = False
+                lbPlateUnread = False
                 lbPlateCar = False
                 lbPlateMyCar = False
             End If
@@ -1236,7 +1235,7 @@ Public Class frmApp_Main
                     lsClassID = "00"
                     lsClassName = gf_Str_StrToDesc(gsCodeClass(0))
 
-                Case lbPlateBus
+                Case lbPlateUnread
                     lsClassID = "01"
                     lsClassName = gf_Str_StrToDesc(gsCodeClass(1))
 
@@ -1259,7 +1258,6 @@ Public Class frmApp_Main
             End Select
 
             Dim lsDvrTime As String = Format(Now, "yyyy-MM-dd HH:mm:ss")
-            Dim lsFnNa As String = Format(Now, "yyMMddHHmmss")
 
             ' 입출입 상태명
             Dim lsStateName As String = String.Empty
@@ -1271,7 +1269,7 @@ Public Class frmApp_Main
                 Case lbPlateMyCar ' 정기등록 차량
                     lsStateName = "정상"
 
-                Case lbPlateBus ' 미인식 차량
+                Case lbPlateUnread ' 미인식 차량
                     lsStateName = "미인식"
 
                 Case lbPlateLimit ' 정기차량 제한
@@ -1312,18 +1310,14 @@ Public Class frmApp_Main
             If asArg <> "SHOW" Then
                 ' A failed FIX_CAR_LIST save returns False before the barrier, the sign and the
                 ' hosts are driven, so the barrier is not opened for this pass.
-                Dim lbDBFlagEps_FIX_CAR_LIST As Boolean = gf_DB_Fix_Car_List_Save()
-
-                If lbDBFlagEps_FIX_CAR_LIST = True Then
+                If gf_DB_Fix_Car_List_Save() = True Then
                     Call gf_Log_keep(SectionName, "입출입 DB 저장에 성공하였습니다." & Space(1) & "(DB : FIX_CAR_LIST)")
 
                     ' 미등록 차량은 출입문이 진입일 경우에만 저장
                     If gsDBUncar = "1" And gsGateTypeCode = "01" And lbPlateCar = True Then
-                        Dim lbDBFlagEps_UN_CAR As Boolean = gf_DB_Un_Car_Save()
-
                         ' A failed UN_CAR save also returns False ahead of the barrier, even
                         ' though FIX_CAR_LIST was already written.
-                        If lbDBFlagEps_UN_CAR = True Then
+                        If gf_DB_Un_Car_Save() = True Then
                             Call gf_Log_keep(SectionName, "입출입 DB 저장에 성공하였습니다." & Space(1) & "(DB : UN CAR)")
                         Else
                             Return False
@@ -1334,17 +1328,15 @@ Public Class frmApp_Main
                 End If
 
                 ' 입출입-게이트
-                Dim lbAccessGateFlag As Boolean = f_Access_Gate(lsClassID, lbPlateCarLimit)
                 ' Barrier and sign failures are only logged; the function still returns True.
-                If lbAccessGateFlag = True Then
+                If f_Access_Gate(lsClassID, lbPlateCarLimit) = True Then
                     Call gf_Log_keep(SectionName, "입출입 차단기 처리를 성공하였습니다.")
                 Else
                     Call gf_Log_keep(SectionName, "입출입 차단기 처리를 실패하였습니다.")
                 End If
 
                 ' 입출입-전광판
-                Dim lbAccessDisplayFlag As Boolean = f_Access_Display(lsClassID)
-                If lbAccessDisplayFlag = True Then
+                If f_Access_Display(lsClassID) = True Then
                     Call gf_Log_keep(SectionName, "입출입 전광판 처리를 성공하였습니다.")
                 Else
                     Call gf_Log_keep(SectionName, "입출입 전광판 처리를 실패하였습니다.")

@@ -197,11 +197,11 @@ Public Class frmSystem_Retail
 
             ' If the reader fails, the code jumps to the shared error path, which shows one
             ' failure message.
-            If gf_Database_Reader(DBSQL1, DBRS1, DBCmd1) = False Then GoTo DataNew
+            If gf_Database_Reader(DBSQL1, DBRS1, DBCmd1) = False Then GoTo Err_Proc
             Do While DBRS1.Read
                 ' If one row fails, loading stops and reports failure. Rows added before it stay
                 ' in the grid.
-                If f_Data_List() = False Then GoTo DataNew
+                If f_Data_List() = False Then GoTo Err_Proc
             Loop
 
             With grdList
@@ -219,7 +219,7 @@ Public Class frmSystem_Retail
             lbLoad = False
             f_Data_Load = True
             Exit Function
-DataNew:
+Err_Proc:
             DBRS1.Close()
             '조회상태 종료상태
             lbLoad = False
@@ -237,39 +237,39 @@ DataNew:
         Try
             ' Rows.Count - 1 is the row just added only because AllowUserToAddRows is False, so
             ' there is no trailing new-row placeholder.
-            Dim aiRow As Integer = 0
-            Dim aiCol As Integer = 0
+            Dim liRow As Integer = 0
+            Dim liCol As Integer = 0
 
             With grdList
                 'Grid에 Row 삽입 및 Row별 높이값 조정
                 .Rows.Add()
-                aiRow = .Rows.Count - 1
+                liRow = .Rows.Count - 1
                 ' This overrides the template height of 23.
-                .Rows(aiRow).Height = 24
+                .Rows(liRow).Height = 24
             End With
 
             With grdList
                 '상태
-                aiCol = -1
+                liCol = -1
 
                 ' The order of these writes must match the column order in the designer: modify,
                 ' key, num, car_num, car_type, mc, in_time, file. "LOAD" marks the row as read
                 ' from the database in the hidden status column.
-                aiCol += 1 : .Item(aiCol, aiRow).Value = "LOAD"
+                liCol += 1 : .Item(liCol, liRow).Value = "LOAD"
                 '기본키
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("INDEX").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("INDEX").ToString
                 '주차장 번호
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("NUM").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("NUM").ToString
                 '차량번호
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("CAR_NUM").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("CAR_NUM").ToString
                 '차량종류
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("KIND").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("KIND").ToString
                 '입차기기
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("MC").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("MC").ToString
                 '입차시간
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("IN_TIME").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("IN_TIME").ToString
                 '사진파일
-                aiCol += 1 : .Item(aiCol, aiRow).Value = DBRS1.Item("FN").ToString
+                liCol += 1 : .Item(liCol, liRow).Value = DBRS1.Item("FN").ToString
             End With
 
             f_Data_List = True

@@ -151,24 +151,23 @@ Module modDB_FIX_CAR
     End Function
 
     ''' <summary>
-    ''' Mode 0 matches asData1 exactly. Mode 1 matches a prefix and the last four characters of
-    ''' asData2. Mode 2 matches the last six characters of asData2. Returns True only for a found
+    ''' Mode 0 matches asPlateID exactly. Mode 1 matches a prefix and the last four characters of
+    ''' asPlateNo. Mode 2 matches the last six characters of asPlateNo. Returns True only for a found
     ''' row with a non-empty CAR_NUM. No match returns False with no log entry here.
     ''' </summary>
-    Function gf_Fix_Car_Find(ByVal asData1 As String, ByVal asData2 As String, ByVal anMode As Integer) As Boolean
+    Function gf_Fix_Car_Find(ByVal asPlateID As String, ByVal asPlateNo As String, ByVal anPlateMode As Integer) As Boolean
 
         Dim lbReturn As Boolean = False
-        Dim lsCarNum As String = String.Empty
 
 
-        ' Both arguments are required in every mode, although mode 0 reads only asData1 and mode 2
-        ' reads only asData2.
-        If Len(asData1) < 1 Then
+        ' Both arguments are required in every mode, although mode 0 reads only asPlateID and mode 2
+        ' reads only asPlateNo.
+        If Len(asPlateID) < 1 Then
             gf_Fix_Car_Find = False
             Exit Function
         End If
 
-        If Len(asData2) < 1 Then
+        If Len(asPlateNo) < 1 Then
             gf_Fix_Car_Find = False
             Exit Function
         End If
@@ -180,36 +179,36 @@ Module modDB_FIX_CAR
             DBSQL1 = DBSQL1 & vbCrLf & "  FROM FIX_CAR"
 
 
-            Select Case anMode
+            Select Case anPlateMode
                 Case 0
-                    DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM              = '" & lf_Sql_Escape(asData1) & "'"
+                    DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM              = '" & lf_Sql_Escape(asPlateID) & "'"
                 Case 1 ' 가변
                     ' 7 ~ 9
-                    If Len(asData1) = 9 Then
-                        ' The length of asData1 picks the pattern and asData2 supplies the text.
-                        ' At length 9, with asData2 "XY991234", CAR_NUM characters 3 and 4 must be
+                    If Len(asPlateID) = 9 Then
+                        ' The length of asPlateID picks the pattern and asPlateNo supplies the text.
+                        ' At length 9, with asPlateNo "XY991234", CAR_NUM characters 3 and 4 must be
                         ' "XY" (SUBSTR counts from 1) and CAR_NUM must end in "1234". A % or _ in
-                        ' asData2 acts as a LIKE wildcard.
-                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE SUBSTR(CAR_NUM, 3, 2)    LIKE  '" & lf_Sql_Escape(Left(asData2, 2)) & "%'" ' 지역번호 비교
-                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asData2, 4)) & "'" ' 뒷4자리 비교
+                        ' asPlateNo acts as a LIKE wildcard.
+                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE SUBSTR(CAR_NUM, 3, 2)    LIKE  '" & lf_Sql_Escape(Left(asPlateNo, 2)) & "%'" ' 지역번호 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asPlateNo, 4)) & "'" ' 뒷4자리 비교
 
-                    ElseIf Len(asData1) = 8 Then
-                        ' At length 8, the first three characters of asData2 must open CAR_NUM.
+                    ElseIf Len(asPlateID) = 8 Then
+                        ' At length 8, the first three characters of asPlateNo must open CAR_NUM.
                         ' Lengths 7 and all others use the first two. Left and Right return the
                         ' whole string when it is shorter than asked.
-                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asData2, 3)) & "%'" ' 마킹코드 비교
-                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asData2, 4)) & "'" ' 뒷4자리 비교
-                    ElseIf Len(asData1) = 7 Then
-                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asData2, 2)) & "%'" ' 마킹코드 비교
-                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asData2, 4)) & "'" ' 뒷4자리 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asPlateNo, 3)) & "%'" ' 마킹코드 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asPlateNo, 4)) & "'" ' 뒷4자리 비교
+                    ElseIf Len(asPlateID) = 7 Then
+                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asPlateNo, 2)) & "%'" ' 마킹코드 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asPlateNo, 4)) & "'" ' 뒷4자리 비교
                     Else
-                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asData2, 2)) & "%'" ' 마킹코드 비교
-                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asData2, 4)) & "'" ' 뒷4자리 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE  '" & lf_Sql_Escape(Left(asPlateNo, 2)) & "%'" ' 마킹코드 비교
+                        DBSQL1 = DBSQL1 & vbCrLf & "   AND CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asPlateNo, 4)) & "'" ' 뒷4자리 비교
                     End If
                 Case 2
                     ' Fewer than six characters returns False without a query.
-                    If Len(asData2) >= 6 Then
-                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asData2, 6)) & "'"
+                    If Len(asPlateNo) >= 6 Then
+                        DBSQL1 = DBSQL1 & vbCrLf & " WHERE CAR_NUM                  LIKE '%" & lf_Sql_Escape(Right(asPlateNo, 6)) & "'"
                     Else
                         gf_Fix_Car_Find = False
                         Exit Function

@@ -68,7 +68,6 @@ Module modDB_Fix_Car_List
     '-- 고정 차량 데이터 데이터베이스 저장
     '---------------------------------------------------------------------------------------------------------------------------'
     Function gf_DB_Fix_Car_List_Save() As Boolean
-        Dim strDate As String = Format(Now, "yyyy-MM-dd HH:mm:ss")
         Try
             With T_FIX_CAR_LIST
                 ' DBEXEC is a shared buffer and must be reset before building. Every line starts

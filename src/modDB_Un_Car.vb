@@ -62,8 +62,8 @@ Module modDB_Un_Car
     ' *********************************************************************************
     Function gf_DB_Un_Car_Save() As Boolean
 
-        Dim lsSQL As String = String.Empty
-        Dim lsReader As String = String.Empty
+        Dim lsSaveMode As String = String.Empty
+        Dim lsLastInTime As String = String.Empty
         ' The search window is the last hour up to now. At 14:30:00 it runs from 13:30:00 to
         ' 14:30:00. The fixed yyyy-MM-dd HH:mm:ss form keeps the text comparable with IN_TIME.
         Dim lsTime1 As String = Format(DateAdd("H", -1, Now), "yyyy-MM-dd HH:mm:ss")
@@ -91,20 +91,20 @@ Module modDB_Un_Car
             ' so no entry in the window means ADD. A non-empty value is this plate's latest entry
             ' time in the window and leads to UPDATE.
             If DBRS1.Read Then
-                lsReader = DBRS1(0).ToString
-                If Len(lsReader) < 1 Then
-                    lsSQL = "ADD"
+                lsLastInTime = DBRS1(0).ToString
+                If Len(lsLastInTime) < 1 Then
+                    lsSaveMode = "ADD"
                 Else
-                    lsSQL = "UPDATE"
+                    lsSaveMode = "UPDATE"
                 End If
             Else
-                lsSQL = "ADD"
+                lsSaveMode = "ADD"
             End If
             DBRS1.Close()
 
             ' For gsLookName "전방" a new row is always inserted, even when a recent entry exists.
             If (gsLookName = "전방") Then
-                lsSQL = "ADD"
+                lsSaveMode = "ADD"
             End If
 
             With T_UN_CAR
@@ -138,7 +138,7 @@ Module modDB_Un_Car
                 DBEXEC = DBEXEC & vbCrLf & "    )"
 
                 ' The INSERT has to run here, before DBEXEC is rebuilt for the UPDATE below.
-                If lsSQL = "ADD" Then
+                If lsSaveMode = "ADD" Then
                     If gf_Database_Execute(DBEXEC) = False Then
                         gf_Log_Keep(SectionName, "일반차량 데이터 저장에 실패하였습니다.")
                         gf_DB_Un_Car_Save = False
@@ -155,10 +155,10 @@ Module modDB_Un_Car
                 DBEXEC = DBEXEC & vbCrLf & "   SET IN_TIME                  = '" & lf_Sql_Escape(.DATA_IN_TIME) & "'"
                 DBEXEC = DBEXEC & vbCrLf & "     , USER_ID                  = '" & lsUser & "'"
                 DBEXEC = DBEXEC & vbCrLf & "     , UPDATE_TIME              = '" & lsTime3 & "'"
-                DBEXEC = DBEXEC & vbCrLf & " WHERE IN_TIME                  = '" & lf_Sql_Escape(lsReader) & "'"
+                DBEXEC = DBEXEC & vbCrLf & " WHERE IN_TIME                  = '" & lf_Sql_Escape(lsLastInTime) & "'"
                 DBEXEC = DBEXEC & vbCrLf & "   AND CAR_NUM                  = '" & lf_Sql_Escape(.DATA_CAR_NUM) & "'"
 
-                If lsSQL = "UPDATE" Then
+                If lsSaveMode = "UPDATE" Then
                     If gf_Database_Execute(DBEXEC) = False Then
                         gf_Log_Keep(SectionName, "일반차량 데이터 저장에 실패하였습니다.")
                         gf_DB_Un_Car_Save = False

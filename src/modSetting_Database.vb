@@ -329,13 +329,13 @@ SkipCode:
     Public Function gf_Database_Execute(ByVal asSQL As String) As Boolean
         ' Each call uses its own command, disposed on both paths, so it never touches DBCmd1 to
         ' DBCmd3.
-        Dim objD3Cmd As New MySqlCommand(asSQL, DBCon)
+        Dim objDBCmd As New MySqlCommand(asSQL, DBCon)
         Try
-            objD3Cmd.ExecuteNonQuery()
-            objD3Cmd.Dispose()
+            objDBCmd.ExecuteNonQuery()
+            objDBCmd.Dispose()
             Return True
         Catch ex As Exception
-            objD3Cmd.Dispose()
+            objDBCmd.Dispose()
             ' The failing SQL text is written to the log.
             gf_Log_Keep(SectionName, asSQL & Space(1) & "데이터베이스 SQL쿼리 실행에 실패하였습니다.(원인: " & ex.Message & ")")
             Return Nothing
@@ -351,10 +351,10 @@ SkipCode:
         Dim objPCB As PictureBox = Nothing
 
         Try
-            Dim nDBC As Boolean = gf_Database_Check() '데이터베이스 체크...
+            Dim bDBCheck As Boolean = gf_Database_Check() '데이터베이스 체크...
 
             objPCB = Obj
-            If nDBC Then
+            If bDBCheck Then
                 objPCB.Image = frmApp_Main.picIco4.Image   '위젯램프 ON...
             Else
                 objPCB.Image = frmApp_Main.picIco1.Image   '위젯램프 OFF...
@@ -378,14 +378,14 @@ SkipCode:
 
         Try
 
-            Dim nDBC As Boolean = gf_Database_Check() '데이터베이스 체크...
+            Dim bDBCheck As Boolean = gf_Database_Check() '데이터베이스 체크...
 
             objBTC1 = Obj1
-            If nDBC Then objBTC1.Enabled = False Else objBTC1.Enabled = True
+            If bDBCheck Then objBTC1.Enabled = False Else objBTC1.Enabled = True
             objBTC1 = Nothing
 
             objBTC2 = Obj2
-            If nDBC Then objBTC2.Enabled = True Else objBTC2.Enabled = False
+            If bDBCheck Then objBTC2.Enabled = True Else objBTC2.Enabled = False
             objBTC2 = Nothing
 
             Return True
