@@ -34,7 +34,7 @@ Module modSetting_Engine
 #Region "번호판 엔진 전역번수"
     Private SectionName As String = "SETTING_ENGINE"
     Private grabBitmap As Bitmap
-    Private grabGrapic As Graphics
+    Private grabGraphic As Graphics
     Private grabPen As Pen
 #End Region
 
@@ -253,7 +253,6 @@ Module modSetting_Engine
     '[번호판 엔진 속성저장 함수]
     Public Function gf_Engine_Save() As Boolean
         Dim Result As Boolean = Nothing                                     '함수 처리결과
-        Dim Line As String = String.Empty                                   'INI파일 라인데이터
         Dim LinePath As String = String.Empty                               'INI파일 전체경로
         Dim LineFold As String = String.Empty                               'INI파일 설정폴더
         Dim LineFile As String = String.Empty                               'INI파일 설정파일
@@ -268,7 +267,6 @@ Module modSetting_Engine
             LinePath = LineFold & LineFile                                                                  'INI파일 전체경로
 
             'Step.02 번호판 인식속성 설정배열 설정
-            Dim Port As clsCamera = CameraPort
 
             ' The write order here is the read order in gf_Engine_Load. Add, remove or move a
             ' value in both places, or the values after it load into the wrong settings.
@@ -324,7 +322,6 @@ Module modSetting_Engine
     '[번호판 엔진 속성로드 함수]
     Public Function gf_Engine_Load() As Boolean
         Dim Result As Boolean = Nothing                                     '함수 처리결과
-        Dim Line As String = String.Empty                                   'INI파일 라인데이터
         Dim LinePath As String = String.Empty                               'INI파일 전체경로
         Dim LineFold As String = String.Empty                               'INI파일 설정폴더
         Dim LineFile As String = String.Empty                               'INI파일 설정파일
@@ -353,7 +350,6 @@ Module modSetting_Engine
             File = Nothing
 
             'Step.02 번호판 인식속성 설정배열 설정
-            Dim Port As clsCamera = CameraPort
 
             Index = -1
 
@@ -542,8 +538,6 @@ Module modSetting_Engine
         Dim Result As Boolean                                               '함수처리 결과
         Dim Temp As String = String.Empty                                   '번호판 임시경로
         Dim TempID As Integer                                               '번호판 지점코드
-        Dim TempNo As Integer                                               '번호판 순번
-        Dim TempStr As String = String.Empty                                '번호판 순번문자
 
         Try
             ' The camera's current capture file is the source. It is copied, so the original stays
@@ -601,22 +595,22 @@ Module modSetting_Engine
         Dim Flag As Boolean = False                                         '번호판 인식결과
 
         Dim Temp As Long                                                    '번호판 응답코드
-        Dim Point As Integer = 0                                            '번호판 타임시작
-        Dim PointEnd As Integer = 0                                         '번호판 타임종료
+        Dim TickStart As Integer = 0                                        '번호판 타임시작
+        Dim TickEnd As Integer = 0                                          '번호판 타임종료
         Dim TempNo As String = String.Empty                                 '번호판 비교번호
 
         Try
-            Point = Environment.TickCount()
+            TickStart = Environment.TickCount()
             ' grPlateArea and grPlateRect are passed ByRef, and the engine fills grPlateRect and
             ' gsPlateResult. The raw return code is kept in gnPlateResult for display and for the
             ' type selection.
             Temp = NgisCarOcrVB(gsPlateFilePath, 0, grPlateArea, gsPlateResult, grPlateRect, gnPlateXDeg, gnPlateYDeg, gnPlateXRatio, gnPlateYRatio)
-            PointEnd = Environment.TickCount()
+            TickEnd = Environment.TickCount()
             gnPlateResult = Temp
 
             ' Elapsed milliseconds of the native call only. File loading and drawing are not
             ' included. For example 1250 - 1000 = 250 ms.
-            gnPlateTime = PointEnd - Point                                  '번호판 인식속도
+            gnPlateTime = TickEnd - TickStart                               '번호판 인식속도
 
             ' Engine return codes 1 to 9999 count as a recognised plate. Zero, negative or larger
             ' codes count as a failure, and gsPlateID gets the "0000" placeholder.
@@ -800,19 +794,19 @@ Module modSetting_Engine
             ' Image.FromFile keeps the photo file locked until the image is disposed. That happens
             ' at the next display, when the previous image in the picture box is disposed.
             grabBitmap = Image.FromFile(gsPlateFilePath)
-            grabGrapic = Graphics.FromImage(grabBitmap)
+            grabGraphic = Graphics.FromImage(grabBitmap)
 
             grabPen.Color = Color.Yellow
             ' The yellow box is the configured search area and the green box is the detected
             ' plate. Width and height are Right - Left and Bottom - Top, so all-zero coordinates
             ' draw a zero-size box.
-            grabGrapic.DrawRectangle(grabPen, grPlateArea.Left, grPlateArea.Top, grPlateArea.Right - grPlateArea.Left, grPlateArea.Bottom - grPlateArea.Top)
+            grabGraphic.DrawRectangle(grabPen, grPlateArea.Left, grPlateArea.Top, grPlateArea.Right - grPlateArea.Left, grPlateArea.Bottom - grPlateArea.Top)
 
             ' The pen is shared with later calls, so it is set back to green, the colour it was
             ' created with.
             grabPen.Color = Color.Green
-            grabGrapic.DrawRectangle(grabPen, grPlateRect.Left, grPlateRect.Top, grPlateRect.Right - grPlateRect.Left, grPlateRect.Bottom - grPlateRect.Top)
-            grabGrapic.Dispose()
+            grabGraphic.DrawRectangle(grabPen, grPlateRect.Left, grPlateRect.Top, grPlateRect.Right - grPlateRect.Left, grPlateRect.Bottom - grPlateRect.Top)
+            grabGraphic.Dispose()
 
 
             With frmApp_Main.picCamera
@@ -856,9 +850,9 @@ Module modSetting_Engine
                 ' Each character becomes "0" for a digit and "1" for anything else, giving a
                 ' layout string. For example "서울12가3456" becomes "110010000".
                 If (Temp >= "0" AndAlso Temp <= "9") Then
-                    TempID = TempID & CStr(0)
+                    TempID = TempID & "0"
                 Else
-                    TempID = TempID & CStr(1)
+                    TempID = TempID & "1"
                 End If
             Next
 

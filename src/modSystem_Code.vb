@@ -40,7 +40,6 @@ Module modSystem_Code
         ' nRow counts the table sections started so far. The failure message uses it to pick an
         ' entry of sCode.
         Dim nRow As Integer = 0
-        Dim sValue As String = String.Empty
 
         Dim sCode As New ArrayList
         Try

@@ -38,13 +38,13 @@ Module modSystem_Grid
     ''' <returns>Boolean</returns>
     ''' <remarks></remarks>
     Public Function gf_Grid_Modify(ByVal Obj As Object) As Boolean
-        Dim lsngRow As Integer = 0
-        Dim lsngCol As Integer = 0
+        Dim lintRow As Integer = 0
+        Dim lintCol As Integer = 0
 
         Try
             With CType(Obj, DataGridView)
-                lsngRow = .CurrentCell.RowIndex
-                lsngCol = .CurrentCell.ColumnIndex
+                lintRow = .CurrentCell.RowIndex
+                lintCol = .CurrentCell.ColumnIndex
 
                 .Item(0, .CurrentRow.Index).Value = "MODIFY"
             End With
@@ -65,42 +65,42 @@ Module modSystem_Grid
     ''' <returns></returns>
     ''' <remarks>Boolean</remarks>
     Public Function gf_Grid_Delete(ByVal Obj As Object) As Boolean
-        Dim lsngCount As Integer = 0
-        Dim lsngRow As Integer = 0
+        Dim lintCount As Integer = 0
+        Dim lintRow As Integer = 0
         Dim lintI As Integer = 0
 
         Try
             ' This counts selected cells, not rows, so a row with several selected cells is marked
             ' and hidden more than once with the same result.
-            lsngCount = Obj.GetCellCount(DataGridViewElementStates.Selected)
+            lintCount = Obj.GetCellCount(DataGridViewElementStates.Selected)
 
             With Obj
                 ' An empty grid leaves the function without setting a result, so it returns False
                 ' and logs nothing.
                 If .RowCount < 1 Then Exit Function
 
-                For lintI = 0 To lsngCount - 1
+                For lintI = 0 To lintCount - 1
 
-                    lsngRow = .SelectedCells(lintI).RowIndex
-                    .Item(0, lsngRow).Value = "DELETE"
+                    lintRow = .SelectedCells(lintI).RowIndex
+                    .Item(0, lintRow).Value = "DELETE"
                     ' Rows are hidden, not removed, so they stay in the grid carrying the DELETE
                     ' marker.
-                    .Rows(lsngRow).Visible = False
+                    .Rows(lintRow).Visible = False
 
                 Next
 
                 ' The current cell moves to the nearest visible row above the last row handled, or
                 ' below it when that row was row 0. If no visible row is found, the current cell
                 ' stays where it was.
-                If lsngRow > 0 Then
-                    For lintI = lsngRow - 1 To 0 Step -1
+                If lintRow > 0 Then
+                    For lintI = lintRow - 1 To 0 Step -1
                         If .Rows(lintI).Visible = True Then
                             .CurrentCell = .Rows(lintI).Cells(8)
                             Exit For
                         End If
                     Next
                 Else
-                    For lintI = lsngRow + 1 To .Rows.Count - 1
+                    For lintI = lintRow + 1 To .Rows.Count - 1
                         If .Rows(lintI).Visible = True Then
                             .CurrentCell = .Rows(lintI).Cells(8)
                             Exit For
@@ -124,8 +124,8 @@ Module modSystem_Grid
     ''' <returns>Boolean</returns>
     ''' <remarks></remarks>
     Public Function gf_Grid_Number(ByVal Obj As Object, Optional ByVal anDigits As Integer = 0) As Boolean
-        Dim lsngRow As Integer = 0
-        Dim lsngCol As Integer = 0
+        Dim lintRow As Integer = 0
+        Dim lintCol As Integer = 0
         Dim lintDigits As Integer = 0
         Dim lstrFormat As String = String.Empty
         Dim lintI As Integer = 0
@@ -145,11 +145,11 @@ Module modSystem_Grid
             Next
 
             With CType(Obj, DataGridView)
-                lsngRow = .CurrentCell.RowIndex
-                lsngCol = .CurrentCell.ColumnIndex
+                lintRow = .CurrentCell.RowIndex
+                lintCol = .CurrentCell.ColumnIndex
 
                 ' A value that CLng cannot convert throws, and the function returns False.
-                .Item(lsngCol, lsngRow).Value = Format(CLng(.Item(lsngCol, lsngRow).Value), lstrFormat)
+                .Item(lintCol, lintRow).Value = Format(CLng(.Item(lintCol, lintRow).Value), lstrFormat)
             End With
 
             Obj = Nothing
@@ -168,15 +168,15 @@ Module modSystem_Grid
     ''' <returns>Boolean</returns>
     ''' <remarks></remarks>
     Public Function gf_Grid_Edit(ByVal Obj As Object) As Boolean
-        Dim lsngRow As Integer = 0
-        Dim lsngCol As Integer = 0
+        Dim lintRow As Integer = 0
+        Dim lintCol As Integer = 0
 
         Try
             With CType(Obj, DataGridView)
-                lsngRow = .CurrentCell.RowIndex
-                lsngCol = .CurrentCell.ColumnIndex
+                lintRow = .CurrentCell.RowIndex
+                lintCol = .CurrentCell.ColumnIndex
 
-                .CurrentCell = Obj(lsngCol, lsngRow)
+                .CurrentCell = Obj(lintCol, lintRow)
                 .BeginEdit(True)
             End With
 
@@ -191,17 +191,17 @@ Module modSystem_Grid
     End Function
 
     Public Function gf_Grid_EndEdit(ByVal Obj As Object) As Boolean
-        Dim lsngRow As Integer = 0
-        Dim lsngCol As Integer = 0
+        Dim lintRow As Integer = 0
+        Dim lintCol As Integer = 0
 
         Try
             With CType(Obj, DataGridView)
-                lsngRow = .CurrentCell.RowIndex
-                lsngCol = .CurrentCell.ColumnIndex
+                lintRow = .CurrentCell.RowIndex
+                lintCol = .CurrentCell.ColumnIndex
 
                 ' On the last row the flag stays set. SendKeys goes to whichever control has
                 ' focus.
-                If (gbGridEnter) And (lsngRow < .RowCount - 1) Then
+                If (gbGridEnter) And (lintRow < .RowCount - 1) Then
                     gbGridEnter = False
                     SendKeys.Send("{UP}")
                     SendKeys.Send("{ESC}")
@@ -235,10 +235,10 @@ Module modSystem_Grid
         Dim lstrString As String = Nothing
         Dim larrString() As String = Nothing
         Dim larrData() As String = Nothing
-        Dim lsngRow As Integer = 0
-        Dim lsngCol As Integer = 0
-        Dim lsngRowStart As Integer = 0
-        Dim lsngColStart As Integer = 0
+        Dim lintRow As Integer = 0
+        Dim lintCol As Integer = 0
+        Dim lintRowStart As Integer = 0
+        Dim lintColStart As Integer = 0
         Dim lintI As Integer = 0
         Dim lintJ As Integer = 0
 
@@ -249,34 +249,34 @@ Module modSystem_Grid
                 ' they do not use up a grid row.
                 larrString = lstrString.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
 
-                lsngRowStart = .CurrentCell.RowIndex
-                lsngColStart = .CurrentCell.ColumnIndex
+                lintRowStart = .CurrentCell.RowIndex
+                lintColStart = .CurrentCell.ColumnIndex
 
-                lsngRow = 0
-                lsngCol = 0
+                lintRow = 0
+                lintCol = 0
 
-                lsngRow = lsngRowStart
+                lintRow = lintRowStart
                 For lintI = 0 To larrString.Length - 1
                     If larrString(lintI) = "" Then Continue For
                     larrData = larrString(lintI).Split(vbTab)
-                    lsngCol = lsngColStart
+                    lintCol = lintColStart
                     For lintJ = 0 To larrData.Length - 1
                         ' Fields past the right edge of the grid are dropped.
-                        If lsngCol > .ColumnCount - 1 Then Exit For
+                        If lintCol > .ColumnCount - 1 Then Exit For
                         ' Running off the bottom returns False, but rows already pasted stay
                         ' changed and marked.
-                        If lsngRow > .Rows.Count - 1 Then
+                        If lintRow > .Rows.Count - 1 Then
                             gf_Grid_Paste = False
                             Exit Function
                         End If
                         ' Only leading whitespace is trimmed.
-                        .Item(lsngCol, lsngRow).Value = larrData(lintJ).TrimStart
-                        lsngCol += 1
+                        .Item(lintCol, lintRow).Value = larrData(lintJ).TrimStart
+                        lintCol += 1
                     Next
                     ' This runs after the fields are written, so a paste that starts at column 0
                     ' still ends with the marker in that column.
-                    .Item(0, lsngRow).Value = "MODIFY"
-                    lsngRow += 1
+                    .Item(0, lintRow).Value = "MODIFY"
+                    lintRow += 1
                 Next
             End With
             Obj = Nothing

@@ -48,7 +48,7 @@ Module modSystem_Image
     End Function
 
     Public Function gf_Image_Save() As Boolean
-        Dim lsData As String = String.Empty
+        Dim lsPath As String = String.Empty
         Dim lsFold As String = String.Empty
         Dim lsFile As String = String.Empty
         Dim liIndex As Integer = 0
@@ -59,13 +59,13 @@ Module modSystem_Image
             lsFold = gsAppPath & "Ini\"
             lsFile = "IMAGE.ini"
 
-            lsData = lsFold & lsFile '### File Name ###
+            lsPath = lsFold & lsFile '### File Name ###
             larrData.Add(gsImageFold)
             larrData.Add(gsImageDelete)
 
             ' Overwrites IMAGE.ini. As with the gate file, the Ini folder under gsAppPath must
             ' already exist.
-            ltWriter = New IO.StreamWriter(lsData)
+            ltWriter = New IO.StreamWriter(lsPath)
 
             For liIndex = 0 To larrData.Count - 1
                 ltWriter.WriteLine(larrData(liIndex))
@@ -89,10 +89,10 @@ Module modSystem_Image
     End Function
 
     Public Function gf_Image_Load() As Boolean
-        Dim lsData As String = String.Empty
+        Dim lsPath As String = String.Empty
         Dim lsFold As String = String.Empty
         Dim lsFile As String = String.Empty
-        Dim lsImage As String = String.Empty
+        Dim lsLine As String = String.Empty
         Dim liIndex As Integer = -1
         Dim ltReader As IO.StreamReader = Nothing
         Dim larrData As New ArrayList
@@ -101,16 +101,16 @@ Module modSystem_Image
             lsFold = gsAppPath & "Ini\"
             lsFile = "IMAGE.ini"
 
-            lsData = lsFold & lsFile '### File Name ###
+            lsPath = lsFold & lsFile '### File Name ###
 
-            ltReader = New IO.StreamReader(lsData)
+            ltReader = New IO.StreamReader(lsPath)
 
             ' The trailing Nothing is stored as well. An empty file sets gsImageFold to Nothing
             ' and then throws on the second read, leaving gsImageDelete unchanged.
             Do
-                lsImage = ltReader.ReadLine()
-                larrData.Add(lsImage)
-            Loop Until lsImage Is Nothing
+                lsLine = ltReader.ReadLine()
+                larrData.Add(lsLine)
+            Loop Until lsLine Is Nothing
 
             ltReader.Close()
             ltReader = Nothing

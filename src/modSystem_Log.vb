@@ -61,7 +61,7 @@ Module modSystem_Log
         Dim lstrFileName As String = String.Empty
         Dim lstrFullName As String = String.Empty
         Dim lintI As Integer = 0
-        Dim lCloser As StreamWriter = Nothing
+        Dim lWriter As StreamWriter = Nothing
         Dim larrLog As New ArrayList
 
         Try
@@ -70,12 +70,12 @@ Module modSystem_Log
             lstrFullName = lstrDirectory & lstrFileName
             larrLog.Add(gsLogFold)
             larrLog.Add(gsLogDelete)
-            lCloser = New StreamWriter(lstrFullName)
+            lWriter = New StreamWriter(lstrFullName)
             For lintI = 0 To larrLog.Count - 1
-                lCloser.WriteLine(larrLog(lintI))
+                lWriter.WriteLine(larrLog(lintI))
             Next
-            lCloser.Close()
-            lCloser = Nothing
+            lWriter.Close()
+            lWriter = Nothing
 
             ' Only the root folder is created here. The year and month subfolders are made by
             ' gf_Log_Keep.
@@ -182,7 +182,6 @@ Module modSystem_Log
         Dim lstrFolder As String = String.Empty
         Dim lstrFileName As String = String.Empty
         Dim lstrString As String = String.Empty
-        Dim lstrErrorString As String = String.Empty
 
         Try
             lstrFolder = Format(Now, "yyyy") & "\" & Format(Now, "MM") & "\"
@@ -192,8 +191,6 @@ Module modSystem_Log
             ' Types longer than 13 characters get one tab and shorter ones get two, so messages
             ' line up. For example, "SYSTEM_LOG" (10 characters) gets two tabs.
             lstrString &= "[" & asType & "]" & IIf(asType.Length > 13, vbTab, vbTab & vbTab) & asStr
-
-            lstrErrorString = "[" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "]" & vbTab & asStr
 
             If Len(gsLogFold) > 0 Then
                 ' This check runs on every call, so a new year or month folder appears with the

@@ -144,7 +144,6 @@ Module modSystem_String
         Dim nTStr As Integer = 0
         Dim nSpace As Integer = 0
         Dim Result As String = String.Empty
-        Dim sString As String = String.Empty
         Dim sSpace As String = String.Empty
 
         Try
@@ -195,11 +194,7 @@ Module modSystem_String
     Public Function gf_Str_StrToByte(ByVal asStr As String) As Integer
 
         Dim nCnt As Integer = 0
-        Dim nBStr As Integer = 0
-        Dim nTStr As Integer = 0
-        Dim nSpace As Integer = 0
         Dim Result As Integer = 0
-        Dim sString As String = String.Empty
 
 
         Try
@@ -249,12 +244,12 @@ Module modSystem_String
     Public Function gf_Str_StrToInteger(ByVal asStr As String) As Integer
 
         Dim Result As Integer = 0
-        Dim nStr As String = Trim(asStr)
+        Dim sStr As String = Trim(asStr)
 
         Try
             ' Thousands commas are removed first, so "1,234" gives 1234. Any conversion failure
             ' returns 0, which cannot be told apart from a real zero.
-            Result = CInt(IIf(Len(nStr) > 0, Replace(nStr, ",", ""), "0"))
+            Result = CInt(IIf(Len(sStr) > 0, Replace(sStr, ",", ""), "0"))
             gf_Str_StrToInteger = Result
 
         Catch ex As Exception
@@ -267,11 +262,11 @@ Module modSystem_String
     Public Function gf_Str_StrToDouble(ByVal asStr As String) As Double
 
         Dim Result As Double = 0
-        Dim nStr As String = Trim(asStr)
+        Dim sStr As String = Trim(asStr)
 
         Try
             ' As in gf_Str_StrToInteger, commas are removed and any failure returns 0.
-            Result = CDbl(IIf(Len(nStr) > 0, Replace(nStr, ",", ""), "0"))
+            Result = CDbl(IIf(Len(sStr) > 0, Replace(sStr, ",", ""), "0"))
             gf_Str_StrToDouble = Result
 
         Catch ex As Exception
@@ -285,18 +280,18 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                asValue = Mid(asStr, nCnt, 1)
-                Select Case asValue
+                sValue = Mid(asStr, nCnt, 1)
+                Select Case sValue
                     ' Only 0 to 9 are kept, so "12-34 5" gives "12345".
                     Case "0" To "9"
-                        Result = Result & asValue
+                        Result = Result & sValue
                 End Select
             Next
 
@@ -313,16 +308,16 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                asValue = Mid(asStr, nCnt, 1)
-                If gf_Str_ChkToAlphabet(asValue) Then
-                    Result = Result & asValue
+                sValue = Mid(asStr, nCnt, 1)
+                If gf_Str_ChkToAlphabet(sValue) Then
+                    Result = Result & sValue
                 End If
             Next
 
@@ -339,16 +334,16 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                asValue = Mid(asStr, nCnt, 1)
-                If gf_Str_ChkToAsc(asValue) Then
-                    Result = Result & asValue
+                sValue = Mid(asStr, nCnt, 1)
+                If gf_Str_ChkToAsc(sValue) Then
+                    Result = Result & sValue
                 End If
             Next
 
@@ -365,7 +360,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -374,8 +369,8 @@ Module modSystem_String
             For nCnt = 1 To Len(asStr)
                 ' Each code is followed by a space, including the last, so the output feeds
                 ' gf_Str_DecToAsc or gf_Str_DecToStr directly. Example: "AB" gives "65 66 ".
-                asValue = CStr(Asc(Mid(asStr, nCnt, 1)))
-                Result = Result & asValue & Space(1)
+                sValue = CStr(Asc(Mid(asStr, nCnt, 1)))
+                Result = Result & sValue & Space(1)
             Next
 
             Return Result
@@ -391,7 +386,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sHex As String = String.Empty
 
         Try
@@ -399,19 +394,19 @@ Module modSystem_String
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                asValue = Mid(asStr, nCnt, 1)
+                sValue = Mid(asStr, nCnt, 1)
 
-                If gf_Str_ChkToAsc(asValue) Then
+                If gf_Str_ChkToAsc(sValue) Then
 
                     ' Asc(1 ASC String) To Hex
-                    sHex = Hex(Asc(asValue))
+                    sHex = Hex(Asc(sValue))
                     ' A space-to-tilde character gives two digits and a space, e.g. "A" gives "41
                     ' ". The other branch gives four digits and a space.
                     Result = Result & String.Concat(UCase(Mid(sHex, 1, 2)), Space(1))
                 Else
 
                     ' Asc(2 ASC String) To Hex
-                    sHex = Right(StrDup(8, "0") & Hex(Asc(asValue)), 8)
+                    sHex = Right(StrDup(8, "0") & Hex(Asc(sValue)), 8)
                     ' Padded to eight digits, as Hex gives for a negative Integer, so positions 5
                     ' to 8 hold the low four hex digits also of a control code such as a tab.
                     Result = Result & UCase(Mid(sHex, 5, 2))
@@ -436,9 +431,9 @@ Module modSystem_String
         ' Return True   : 문자
 
         Dim nCnt As Integer = 0
-        Dim nErr As Boolean = False
+        Dim bErr As Boolean = False
         Dim Result As Boolean = False
-        Dim nValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -446,16 +441,16 @@ Module modSystem_String
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                nValue = Mid(asStr, nCnt, 1)
+                sValue = Mid(asStr, nCnt, 1)
 
-                Select Case nValue
+                Select Case sValue
                     Case "0" To "9"
                     Case Else
-                        nErr = True
+                        bErr = True
                 End Select
             Next
 
-            If Not nErr Then Result = True Else Result = False
+            If Not bErr Then Result = True Else Result = False
 
             gf_Str_ChkToDigit = Result
         Catch ex As Exception
@@ -471,9 +466,9 @@ Module modSystem_String
         ' Return True   : 문자
 
         Dim nCnt As Integer = 0
-        Dim nErr As Boolean = False
+        Dim bErr As Boolean = False
         Dim Result As Boolean = False
-        Dim nValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -481,16 +476,16 @@ Module modSystem_String
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                nValue = Mid(asStr, nCnt, 1)
+                sValue = Mid(asStr, nCnt, 1)
 
-                Select Case nValue
+                Select Case sValue
                     Case "A" To "Z", "a" To "z"
                     Case Else
-                        nErr = True
+                        bErr = True
                 End Select
             Next
 
-            If Not nErr Then Result = True Else Result = False
+            If Not bErr Then Result = True Else Result = False
 
             gf_Str_ChkToAlphabet = Result
         Catch ex As Exception
@@ -506,9 +501,9 @@ Module modSystem_String
         ' Return True   : 문자
 
         Dim nCnt As Integer = 0
-        Dim nErr As Boolean = False
+        Dim bErr As Boolean = False
         Dim Result As Boolean = False
-        Dim nValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -517,15 +512,15 @@ Module modSystem_String
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                nValue = Mid(asStr, nCnt, 1)
-                Select Case nValue
+                sValue = Mid(asStr, nCnt, 1)
+                Select Case sValue
                     Case " " To "~"
                     Case Else
-                        nErr = True
+                        bErr = True
                 End Select
             Next
 
-            If Not nErr Then Result = True Else Result = False
+            If Not bErr Then Result = True Else Result = False
 
             gf_Str_ChkToAsc = Result
         Catch ex As Exception
@@ -541,26 +536,26 @@ Module modSystem_String
         ' Return True   : 문자
 
         Dim nCnt As Integer = 0
-        Dim nErr As Boolean = False
+        Dim bErr As Boolean = False
         Dim Result As Boolean = False
-        Dim nValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
             If Len(asStr) < 1 Then Return Result
 
             For nCnt = 1 To Len(asStr)
-                nValue = Mid(asStr, nCnt, 1)
-                Select Case nValue
+                sValue = Mid(asStr, nCnt, 1)
+                Select Case sValue
                     Case " " To "~"
                     Case Else
-                        nErr = True
+                        bErr = True
                 End Select
             Next
 
             ' True when any character falls outside space to tilde. Empty text returns False, as
             ' gf_Str_ChkToAsc does, so the two are not exact opposites.
-            If nErr Then Result = True Else Result = False
+            If bErr Then Result = True Else Result = False
 
             gf_Str_ChkToUnicode = Result
         Catch ex As Exception
@@ -733,7 +728,7 @@ Module modSystem_String
 
         Dim Result As String = String.Empty
         Dim nCnt As Integer = 0
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sDec() As String
 
         ' Dec
@@ -750,9 +745,9 @@ Module modSystem_String
                 ' CInt throws on a non-numeric piece, such as the empty one a doubled space makes,
                 ' and Chr throws on an out-of-range value. The Catch then returns the characters
                 ' converted so far, not an empty string.
-                asValue = Chr(CInt(sDec(nCnt)))
-                If gf_Str_ChkToAsc(asValue) Then
-                    Result = Result & asValue
+                sValue = Chr(CInt(sDec(nCnt)))
+                If gf_Str_ChkToAsc(sValue) Then
+                    Result = Result & sValue
                 End If
             Next
 
@@ -805,7 +800,7 @@ Module modSystem_String
 
         Dim Result As String = String.Empty
         Dim nCnt As Integer = 0
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sDec() As String
 
         ' Dec
@@ -817,8 +812,8 @@ Module modSystem_String
             sDec = Split(asStr, Space(1))
             ' As in gf_Str_DecToAsc, each value needs a trailing space or the last one is lost.
             For nCnt = 0 To UBound(sDec) - 1
-                asValue = Chr(CInt(sDec(nCnt)))
-                Result = Result & asValue
+                sValue = Chr(CInt(sDec(nCnt)))
+                Result = Result & sValue
             Next
 
             Return Result
@@ -834,7 +829,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -842,8 +837,8 @@ Module modSystem_String
 
             For nCnt = 1 To Len(asStr)
                 ' Same output as gf_Str_StrToDec.
-                asValue = CStr(Asc(Mid(asStr, nCnt, 1)))
-                Result = Result & asValue & Space(1)
+                sValue = CStr(Asc(Mid(asStr, nCnt, 1)))
+                Result = Result & sValue & Space(1)
             Next
 
             Return Result
@@ -859,7 +854,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
 
         Try
 
@@ -868,8 +863,8 @@ Module modSystem_String
             For nCnt = 1 To Len(asStr)
                 ' Hex does not pad, so codes below 16 give one digit. Each value is followed by a
                 ' space, which the parsers in this module need.
-                asValue = Hex(Asc(Mid(asStr, nCnt, 1)))
-                Result = Result & asValue & Space(1)
+                sValue = Hex(Asc(Mid(asStr, nCnt, 1)))
+                Result = Result & sValue & Space(1)
             Next
 
             Return Result
@@ -885,7 +880,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sHex() As String
 
         Try
@@ -903,13 +898,13 @@ Module modSystem_String
             For nCnt = 0 To UBound(sHex) - 1
                 ' Convert.ToUInt32 throws on a non-hex piece and Convert.ToChar throws on a value
                 ' above 65535. The Catch then returns the codes converted so far.
-                asValue = Convert.ToChar(Convert.ToUInt32(sHex(nCnt), 16))
+                sValue = Convert.ToChar(Convert.ToUInt32(sHex(nCnt), 16))
 
-                If gf_Str_ChkToAsc(asValue) Then
-                    Result = Result & CStr(Asc(asValue)) & Space(1)
+                If gf_Str_ChkToAsc(sValue) Then
+                    Result = Result & CStr(Asc(sValue)) & Space(1)
                 Else
                     ' 20100217
-                    Result = Result & CStr(Asc(asValue)) & Space(1)
+                    Result = Result & CStr(Asc(sValue)) & Space(1)
                 End If
             Next
 
@@ -926,7 +921,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sHex() As String
 
         Try
@@ -941,9 +936,9 @@ Module modSystem_String
             For nCnt = 0 To UBound(sHex) - 1
                 ' CInt accepts the "&H" prefix, so "41" becomes 65 and Chr gives "A". Example:
                 ' gf_Str_AscToHex("AB") gives "41 42 ", which this turns back into "AB".
-                asValue = Chr(CInt("&H" & UCase(sHex(nCnt))))
-                If gf_Str_ChkToAsc(asValue) Then
-                    Result = Result & asValue
+                sValue = Chr(CInt("&H" & UCase(sHex(nCnt))))
+                If gf_Str_ChkToAsc(sValue) Then
+                    Result = Result & sValue
                 End If
             Next
             Return Result
@@ -959,7 +954,7 @@ Module modSystem_String
 
         Dim nCnt As Integer = 0
         Dim Result As String = String.Empty
-        Dim asValue As String = String.Empty
+        Dim sValue As String = String.Empty
         Dim sHex() As String
 
         Try
@@ -973,8 +968,8 @@ Module modSystem_String
             ' Each hex value needs a trailing space or the last one is lost.
             For nCnt = 0 To UBound(sHex) - 1
                 ' Unlike gf_Str_HexToAsc, every character is kept, including control characters.
-                asValue = Chr(CInt("&H" & UCase(sHex(nCnt))))
-                Result = Result & asValue
+                sValue = Chr(CInt("&H" & UCase(sHex(nCnt))))
+                Result = Result & sValue
             Next
             Return Result
 
