@@ -29,7 +29,7 @@ Public Class clsLanPort
     Private lsTXData As String = String.Empty     'COM 포트 송신데이터
 
     Private loTxtBox As System.Windows.Forms.TextBox
-    Public Delegate Sub DataReceiveDelegate(ByVal asStr As String)          '#5-6 데이터를 Read 할 때마다 메세지 박스에 출력 후 수신한 데이터 표출 (메시지 전송을 감지하는 Event 메서드를 대리자에 전달하여 처리)
+    Public Delegate Sub DataReceiveDelegate(ByVal asStr As String)          '데이터를 Read 할 때마다 메세지 박스에 출력 후 수신한 데이터 표출 (메시지 전송을 감지하는 Event 메서드를 대리자에 전달하여 처리)
 
     Public Property Alive() As Boolean
         Get

@@ -3,7 +3,7 @@
 Namespace Basler.Pylon
 
     Public Enum TimeoutHandling
-        Return_ = 0
+        [Return] = 0
         ThrowException = 1
     End Enum
 
