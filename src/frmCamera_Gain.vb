@@ -1,7 +1,7 @@
 Option Explicit On
 
 ''' <summary>
-''' Settings screen for one camera's gain, shutter and time-period values, selected by lnIdx.
+''' Settings screen for one month's gain, shutter and time-period values, selected by lnIdx.
 ''' </summary>
 Public Class frmCamera_Gain
     ' 클래스 변수
@@ -10,8 +10,8 @@ Public Class frmCamera_Gain
     Dim lnIdx As Integer = 0
 
     ''' <summary>
-    ''' This must be called before Form_Start, because lnIdx picks the camera entry that is loaded
-    ''' and saved. If it is never called, entry 0 is used.
+    ''' This must be called before Form_Start, because lnIdx picks the month (1 to 12) whose entry
+    ''' is loaded and saved. If it is never called, entry 0 is used.
     ''' </summary>
     Public Sub Form_Data(anIdx As Integer)
         lnIdx = anIdx
